@@ -1,0 +1,131 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Runs the program's forms on one thread, as the program does, and answers its modal dialogs in
+''' the order that a test expects them, as a person would. A dialog that no test expects is noted
+''' in Messages and closed, so that a wrong turn fails the test instead of hanging it.
+''' </summary>
+Friend Module UI
+    Private ReadOnly Work As New BlockingCollection(Of Action)
+    Private ReadOnly Answers As New Queue(Of Action(Of Form))
+    Private ReadOnly Answered As New HashSet(Of Form)
+    ''' <summary>The texts of the message boxes answered, and of the dialogs that no test expected.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    Private UiThread As Thread
+    ''' <summary>The program's forms, as the program itself reaches them.</summary>
+    Public ReadOnly Property Forms As Global.FeWoPlaner.My.MyProject.MyForms
+        Get
+            Return Global.FeWoPlaner.My.MyProject.Forms
+        End Get
+    End Property
+    Private WithEvents Ticker As System.Windows.Forms.Timer
+
+    ''' <summary>
+    ''' Runs the action on the UI thread and waits for it; its exception comes back to the test.
+    ''' </summary>
+    Public Sub Run(ByVal action As Action)
+        If UiThread Is Nothing Then
+            UiThread = New Thread(AddressOf Pump)
+            UiThread.IsBackground = True
+            UiThread.SetApartmentState(ApartmentState.STA)
+            UiThread.Start()
+        End If
+        Dim failure As Exception = Nothing
+        Dim done As New ManualResetEventSlim
+        Work.Add(Sub()
+                     Try
+                         action()
+                     Catch ex As Exception
+                         failure = ex
+                     End Try
+                     done.Set()
+                 End Sub)
+        done.Wait()
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString, failure)
+    End Sub
+
+    Private Sub Pump()
+        Ticker = New System.Windows.Forms.Timer With {.Interval = 100, .Enabled = True}
+        Dim action As Action = Nothing
+        Do
+            If Work.TryTake(action, 20) Then action() Else Application.DoEvents()
+        Loop
+    End Sub
+
+    Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
+        Dim dialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+        If dialog Is Nothing OrElse Answered.Contains(dialog) Then Return
+        Answered.Add(dialog)
+        If Answers.Count = 0 Then
+            Messages.Add("unerwartet: " & dialog.GetType.Name & " " & MessageText(dialog))
+            dialog.DialogResult = DialogResult.Cancel
+        Else
+            ' Answered after this tick, so that a dialog the answer opens gets its own tick.
+            Dim answer As Action(Of Form) = Answers.Dequeue()
+            dialog.BeginInvoke(Sub() answer(dialog))
+        End If
+    End Sub
+
+    ''' <summary>The next modal dialog is handed to the answer.</summary>
+    Public Sub Expect(ByVal answer As Action(Of Form))
+        Answers.Enqueue(answer)
+    End Sub
+
+    ''' <summary>The next modal dialog is a message box: its text is noted, and the button pressed.</summary>
+    Public Sub ExpectMessage(Optional ByVal button As DialogResult = DialogResult.OK)
+        Expect(Sub(f)
+                   Messages.Add(MessageText(f))
+                   f.DialogResult = button
+               End Sub)
+    End Sub
+
+    ''' <summary>The next modal dialog is a file dialog: the file name is typed in and confirmed.</summary>
+    Public Sub ExpectFile(ByVal fileName As String)
+        Expect(Sub(f)
+                   Dim owner As Object = Field(f, "owner")
+                   CType(Field(owner, "fileNameComboBox"), ComboBox).Text = fileName
+                   CType(Field(owner, "openSaveButton"), Button).PerformClick()
+               End Sub)
+    End Sub
+
+    ''' <summary>True when every expected dialog came; the rest are dropped for the next test.</summary>
+    Public Function AllAnswered() As Boolean
+        AllAnswered = Answers.Count = 0
+        Answers.Clear()
+    End Function
+
+    Private Function MessageText(ByVal f As Form) As String
+        If f.GetType.Name = "MessageBoxForm" Then Return CStr(Field(f, "msgbox_text"))
+        Return f.Text
+    End Function
+
+    Public Function Field(ByVal target As Object, ByVal name As String) As Object
+        Dim t As Type = target.GetType
+        Do Until t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic) IsNot Nothing
+            t = t.BaseType
+        Loop
+        Return t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(target)
+    End Function
+
+    ''' <summary>
+    ''' Starts the program as a user does on a first start, with its data folder under a new
+    ''' temporary folder: the program says that the folder is missing, creates it from the files
+    ''' beside it and shows the demo message. Returns the data folder.
+    ''' </summary>
+    Public Function StartProgram() As String
+        Dim folder As String = Path.Combine(Path.GetTempPath, "FeWoPlaner-Tests", Guid.NewGuid.ToString("N"), "FeWoPlaner")
+        Run(Sub()
+                If Forms.Form_start IsNot Nothing Then Forms.Form_start.Close()
+                Messages.Clear()
+                appData = folder
+                dbpath = Path.Combine(folder, "db.fre")
+                conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & dbpath & ";"
+                ExpectMessage()
+                ExpectMessage()
+                Forms.Form_start.Show()
+            End Sub)
+        Return folder
+    End Function
+End Module
