@@ -17,4 +17,18 @@ Public Class StartTests
         Assert.True(AllAnswered())
     End Sub
 
+    <Fact>
+    Public Sub BookingsOfTheChosenMonthAreColouredWithTheirGuestInTheTooltip()
+        StartProgram()
+        Query("INSERT INTO FeWo2 (Name, Vorname, Strasse, Plz, Ort, AnzErw, AnzKin, Anreisetag, Abreisetag, Bettzeug) VALUES ('Kurz', 'Eva', 'Weg 2', '11111', 'Kiel', 2, 1, ?, ?, 1)", New Date(2026, 12, 10), New Date(2026, 12, 14))
+        ShowMonth(12, 2026)
+        Run(Sub()
+                Dim start = Forms.Form_start
+                Dim days() As TextBox = Field(start, "TB_FeWo_Akt")
+                Assert.Equal(Color.YellowGreen, days(31 + 9).BackColor)
+                Assert.Equal(Color.White, days(31 + 14).BackColor)
+                Assert.Equal("Eva Kurz;Kiel;3 Pers.; benötigt Bettwäsche", start.ToolTip.GetToolTip(days(31 + 9)))
+            End Sub)
+    End Sub
+
 End Class

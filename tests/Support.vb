@@ -1,4 +1,5 @@
 Imports System.Collections.Concurrent
+Imports System.Data
 Imports System.Reflection
 Imports System.Threading
 
@@ -107,6 +108,32 @@ Friend Module UI
             t = t.BaseType
         Loop
         Return t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(target)
+    End Function
+
+    ''' <summary>Chooses month and year in the main window's combos, as a user does.</summary>
+    Public Sub ShowMonth(ByVal month As Integer, ByVal year As Integer)
+        Run(Sub()
+                CType(Forms.Form_start.Controls("CB_Year"), ComboBox).SelectedItem = year
+                CType(Forms.Form_start.Controls("CB_Month"), ComboBox).SelectedIndex = month - 1
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Runs SQL on the database of the running test directly, the ? marks taking the values in
+    ''' order, and returns the rows it selects.
+    ''' </summary>
+    Public Function Query(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+        Dim table As New DataTable
+        Using connection As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & dbpath)
+            connection.Open()
+            Using command As New Mono.Data.Sqlite.SqliteCommand(sql, connection)
+                For Each value As Object In values
+                    command.Parameters.Add(New Mono.Data.Sqlite.SqliteParameter With {.Value = value})
+                Next
+                table.Load(command.ExecuteReader)
+            End Using
+        End Using
+        Return table
     End Function
 
     ''' <summary>
