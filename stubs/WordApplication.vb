@@ -3,13 +3,8 @@
 ' ProgId. Only the members the program calls are here: Documents.Add, Visible, ActiveDocument,
 ' Bookmarks.Exists, Bookmarks(name).Range.Text. The filled document is written as a .docx file
 ' to the user's documents folder after every change, so the file always holds the latest state.
-Option Strict On
-Option Explicit On
-
-Imports System.Collections.Generic
 Imports System.Globalization
 Imports System.IO
-Imports System.Linq
 Imports System.Runtime.InteropServices
 Imports DocumentFormat.OpenXml
 Imports DocumentFormat.OpenXml.Packaging
@@ -40,10 +35,7 @@ Public Class WordApplication
         End Set
     End Property
 
-    Public Property Visible() As Boolean
-        Get
-            Return m_Visible
-        End Get
+    Public WriteOnly Property Visible() As Boolean
         Set(ByVal value As Boolean)
             m_Visible = value
         End Set
@@ -72,9 +64,6 @@ Public Class WordApplication
         Private m_Bookmarks As WordBookmarks
 
         Friend Sub New(ByVal templatePath As String)
-            If Path.DirectorySeparatorChar <> "\"c Then
-                templatePath = templatePath.Replace("\"c, Path.DirectorySeparatorChar)
-            End If
             ' The template is read into memory (File.ReadAllBytes throws when it is missing) and
             ' its main part's content type is changed from template to document, as Word does.
             Dim bytes() As Byte = File.ReadAllBytes(templatePath)
@@ -167,10 +156,7 @@ Public Class WordApplication
 
         ' Setting the text replaces whatever lay between the bookmark's start and end, keeping
         ' the formatting of the first replaced run, then writes the document file anew.
-        Public Property Text() As String
-            Get
-                Return String.Concat(m_Doc.RunsOf(m_Start).SelectMany(Function(r) r.Elements(Of W.Text)()).Select(Function(t) t.Text))
-            End Get
+        Public WriteOnly Property Text() As String
             Set(ByVal value As String)
                 Dim runs As List(Of W.Run) = m_Doc.RunsOf(m_Start)
                 Dim newRun As New W.Run()
