@@ -116,6 +116,8 @@ Public Class Form_NeueBuchung
 
             BS.DataSource = DT
             DGV_Gaeste.DataSource = BS
+            ' Binding makes the columns anew, so the key is hidden again when Form_Gaeste reloads.
+            DGV_Gaeste.Columns(0).Visible = False
 
             Dim Sql = "SELECT COUNT (*) FROM Gaeste;"
             Dim Cmd = New OleDbCommand(Sql, conn)
