@@ -139,17 +139,19 @@ Friend Module UI
     ''' <summary>
     ''' Starts the program as a user does on a first start, with its data folder under a new
     ''' temporary folder: the program says that the folder is missing, creates it from the files
-    ''' beside it and shows the demo message. Returns the data folder.
+    ''' beside it and shows the demo message. Returns the data folder. Given an existing data
+    ''' folder, starts the program again on it: only its licence message is answered.
     ''' </summary>
-    Public Function StartProgram() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath, "FeWoPlaner-Tests", Guid.NewGuid.ToString("N"), "FeWoPlaner")
+    Public Function StartProgram(Optional ByVal folder As String = Nothing) As String
+        Dim firstStart As Boolean = folder Is Nothing
+        If firstStart Then folder = Path.Combine(Path.GetTempPath, "FeWoPlaner-Tests", Guid.NewGuid.ToString("N"), "FeWoPlaner")
         Run(Sub()
                 If Forms.Form_start IsNot Nothing Then Forms.Form_start.Close()
                 Messages.Clear()
                 appData = folder
                 dbpath = Path.Combine(folder, "db.fre")
                 conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & dbpath & ";"
-                ExpectMessage()
+                If firstStart Then ExpectMessage()
                 ExpectMessage()
                 Forms.Form_start.Show()
             End Sub)
