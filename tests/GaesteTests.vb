@@ -54,10 +54,7 @@ Public Class GaesteTests
                    b.DTP_Abreisetag.Value = Today.AddDays(14)
                    b.Btn_Save.PerformClick()
                End Sub)
-        Run(Sub()
-                Forms.Form_NeueBuchung.ShowDialog()
-                Forms.Form_NeueBuchung.Dispose() ' the next test gets a new one on its own database
-            End Sub)
+        Run(Sub() Forms.Form_NeueBuchung.ShowDialog())
         Assert.Equal("Muster Max 2", String.Join(" ", Query("SELECT Name, Vorname, AnzErw FROM FeWo1").Rows(0).ItemArray))
         Assert.True(AllAnswered())
     End Sub

@@ -146,7 +146,10 @@ Friend Module UI
         Dim firstStart As Boolean = folder Is Nothing
         If firstStart Then folder = Path.Combine(Path.GetTempPath, "FeWoPlaner-Tests", Guid.NewGuid.ToString("N"), "FeWoPlaner")
         Run(Sub()
-                If Forms.Form_start IsNot Nothing Then Forms.Form_start.Close()
+                ' The forms of an earlier start go, so that none keeps its connection to an old folder.
+                For Each form As Reflection.PropertyInfo In Forms.GetType.GetProperties
+                    form.SetValue(Forms, Nothing)
+                Next
                 Messages.Clear()
                 appData = folder
                 dbpath = Path.Combine(folder, "db.fre")
