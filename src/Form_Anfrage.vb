@@ -372,7 +372,9 @@ Public Class Form_Anfrage
                 appWord.ActiveDocument.Bookmarks("Tage").Range.Text = AnzEnteltage
             End If
 
-            PreiseBerechnen(ds, Kategorie, DTP_Anreisetag.Value, DTP_Abreisetag.Value, AnzEnteltage, CInt(TB_Erwachsene.Text), CInt(TB_Kinder.Text), CB_Bettzeug.Checked,
+            ' Only the pickers' dates are passed: with their time of day, an arrival at 18:00
+            ' three days before HSAnfang counted 2 low-season days instead of 3.
+            PreiseBerechnen(ds, Kategorie, DTP_Anreisetag.Value.Date, DTP_Abreisetag.Value.Date, AnzEnteltage, CInt(TB_Erwachsene.Text), CInt(TB_Kinder.Text), CB_Bettzeug.Checked,
                             Preis, Kurtaxe, Bettzeug, PreisGesamt)
             If appWord.ActiveDocument.Bookmarks.Exists("PreisWohnung") = True Then
                 appWord.ActiveDocument.Bookmarks("PreisWohnung").Range.Text = Format((Preis), "0.00") & " €"
