@@ -275,7 +275,6 @@ Public Class Form_Anfrage
                 ' A guest counts as present when Name, Vorname and Ort all match; Strasse and Plz
                 ' are not compared.
                 If row("Name") = strName And row("Vorname") = strVorname And row("Ort") = strOrt Then
-                    MsgBox("Der Gast ist bereits vorhanden!", vbExclamation, "neuer Gast")
                     Return 1
                 End If
             Next
