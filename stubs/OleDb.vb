@@ -77,6 +77,10 @@ Namespace Global.System.Data.OleDb
         Public Function Add(ByVal parameterName As String, ByVal oleDbType As OleDbType) As SqliteParameter
             Return m_Command.Parameters.Add(parameterName, DbType.DateTime)
         End Function
+
+        Public Function AddWithValue(ByVal parameterName As String, ByVal value As Object) As SqliteParameter
+            Return m_Command.Parameters.AddWithValue(parameterName, value)
+        End Function
     End Class
 
     Public Class OleDbCommand
