@@ -47,7 +47,7 @@ Public Class Form_SelBuchung
         DGV_Buchungen.Columns("Anreisetag").DefaultCellStyle.Format = "d"
         DGV_Buchungen.Columns("Abreisetag").DefaultCellStyle.Format = "d"
         ' Widths of the columns after the hidden ID; together they give DGV_Width.
-        Dim Breiten() As Integer = {0, 80, 80, 105, 41, 100, 80, 45, 75, 75, 60}
+        Dim Breiten() As Integer = {0, 80, 80, 105, 41, 95, 80, 45, 75, 75, 65}
         For i As Integer = 1 To Breiten.Length - 1
             DGV_Buchungen.Columns(i).Width = Breiten(i)
             DGV_Width += Breiten(i)
