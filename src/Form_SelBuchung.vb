@@ -124,8 +124,8 @@ Public Class Form_SelBuchung
 
         Dim row As DataRowView = DGV_Buchungen.SelectedRows(0).DataBoundItem
         If WarnDelete Then
-            Dim warn As New Form_Warn("Soll die Buchung von " & row("Vorname") & " " & row("Name") & " vom " &
-                                      CDate(row("Anreisetag")).ToShortDateString & " bis " & CDate(row("Abreisetag")).ToShortDateString & " gelöscht werden?", True)
+            Dim warn As New Form_Warn("Buchung von " & row("Vorname") & " " & row("Name") & vbCrLf & "vom " &
+                                      CDate(row("Anreisetag")).ToShortDateString & " bis " & CDate(row("Abreisetag")).ToShortDateString & " löschen?", True)
             warn.Text = "Buchung löschen"
             warn.ShowDialog()
             If warn.Cancel Then Return

@@ -112,7 +112,7 @@ Public Class BuchungTests
         WarnDelete = True
         Assert.True(AllAnswered())
         Assert.Equal("Bitte Buchung auswählen!", unselected)
-        Assert.Equal({"Soll die Buchung von Eva Kurz vom " & Tag.ToShortDateString & " bis " & Tag.AddDays(3).ToShortDateString & " gelöscht werden?"}, warnings)
+        Assert.Equal({"Buchung von Eva Kurz" & vbCrLf & "vom " & Tag.ToShortDateString & " bis " & Tag.AddDays(3).ToShortDateString & " löschen?"}, warnings)
         Assert.False(off)
         Assert.Equal(Tag.AddDays(8), Query("SELECT Anreisetag FROM FeWo1").Rows.Cast(Of DataRow).Single()(0))
         Run(Sub() Assert.False(Marked(0, Tag)))
