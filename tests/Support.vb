@@ -57,6 +57,7 @@ Friend Module UI
 
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
         Dim dialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+        Answered.RemoveWhere(Function(f) Not f.Visible)
         If dialog Is Nothing OrElse Answered.Contains(dialog) Then Return
         Answered.Add(dialog)
         If Answers.Count = 0 Then
