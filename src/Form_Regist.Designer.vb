@@ -33,6 +33,7 @@ Partial Class Form_Regist
         Me.Lbl_7 = New System.Windows.Forms.Label()
         Me.Btn_cancel = New System.Windows.Forms.Button()
         Me.Lbl_2 = New System.Windows.Forms.Label()
+        Me.Btn_mail = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'Lbl_MAC_Header
@@ -113,7 +114,7 @@ Partial Class Form_Regist
         '
         'Btn_cancel
         '
-        Me.Btn_cancel.Location = New System.Drawing.Point(88, 296)
+        Me.Btn_cancel.Location = New System.Drawing.Point(146, 296)
         Me.Btn_cancel.Name = "Btn_cancel"
         Me.Btn_cancel.Size = New System.Drawing.Size(84, 26)
         Me.Btn_cancel.TabIndex = 6
@@ -130,11 +131,21 @@ Partial Class Form_Regist
         Me.Lbl_2.TabIndex = 8
         Me.Lbl_2.Text = "mail@vendor.example"
         '
+        'Btn_mail
+        '
+        Me.Btn_mail.Location = New System.Drawing.Point(54, 296)
+        Me.Btn_mail.Name = "Btn_mail"
+        Me.Btn_mail.Size = New System.Drawing.Size(84, 26)
+        Me.Btn_mail.TabIndex = 9
+        Me.Btn_mail.Text = "per Mail senden"
+        Me.Btn_mail.UseVisualStyleBackColor = True
+        '
         'Form_Regist
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(284, 334)
+        Me.Controls.Add(Me.Btn_mail)
         Me.Controls.Add(Me.Lbl_2)
         Me.Controls.Add(Me.Btn_cancel)
         Me.Controls.Add(Me.Lbl_7)
@@ -166,4 +177,5 @@ Partial Class Form_Regist
     Friend WithEvents Lbl_7 As Label
     Friend WithEvents Btn_cancel As Button
     Friend WithEvents Lbl_2 As Label
+    Friend WithEvents Btn_mail As Button
 End Class

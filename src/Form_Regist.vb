@@ -7,7 +7,7 @@ Public Class Form_Regist
         Me.Dispose()
     End Sub
 
-    Private Sub btn_mail_Click(sender As Object, e As EventArgs)
+    Private Sub btn_mail_Click(sender As Object, e As EventArgs) Handles Btn_mail.Click
         Dim text As String = "Meine MAC-Adresse lautet: " + Form_start.strMacAdr + vbCrLf + vbCrLf
 
         Dim mail As New MailMessage
@@ -22,11 +22,11 @@ Public Class Form_Regist
         mail.Subject = "MAC-Adresse für Turniermanager"
 
         'Mail-Text
-        mail.Body = "this is a sample body"
+        mail.Body = text
 
         'Versandserver
         Dim client As SmtpClient = New SmtpClient("127.0.0.1")
-        client.UseDefaultCredentials = True
+        client.Credentials = Net.CredentialCache.DefaultNetworkCredentials
         client.Port = 587
 
         Try
