@@ -21,7 +21,6 @@ Public Class RegistTests
     <Fact>
     Public Sub MailButtonSendsTheUserIdToTheVendor()
         StartProgram()
-        NewRegistForm()
         ' The local receiver at the address and port that the program names; it prints each mail.
         Dim receiver = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-u -m smtpd -n -c DebuggingServer 127.0.0.1:587") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
@@ -52,7 +51,6 @@ Public Class RegistTests
     <Fact>
     Public Sub WithoutReceiverTheErrorShowsAndTheFormCloses()
         StartProgram()
-        NewRegistForm()
         Dim closed As Boolean
         Expect(Sub(f)
                    AddHandler f.FormClosing, Sub() closed = True
@@ -64,14 +62,6 @@ Public Class RegistTests
         Assert.StartsWith("Fehler beim Senden: ", Messages(2))
         Assert.True(closed)
         Assert.True(AllAnswered())
-    End Sub
-
-    ''' <summary>
-    ''' The mail button only closes the form, so its default instance outlives a test; a new one,
-    ''' as a new start of the program has, is a dialog that the harness has not answered yet.
-    ''' </summary>
-    Private Sub NewRegistForm()
-        Run(Sub() Forms.Form_Regist = Nothing)
     End Sub
 
     Private Sub WaitForReceiver()
