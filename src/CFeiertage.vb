@@ -27,8 +27,8 @@ Public Class CFeiertage
                 Dim m2 As Integer = _Year Mod 4
                 'Jahr modulo 7 
                 Dim m3 As Integer = _Year Mod 7
-                Dim d As Integer = Val(((8 * Val((_Year) / 100) + 13) / 25 - 2))
-                Dim M As Integer = Val(_Year / 100) - Val(_Year / 400) - 2
+                Dim d As Integer = Int(((8 * Int((_Year) / 100) + 13) / 25 - 2))
+                Dim M As Integer = Int(_Year / 100) - Int(_Year / 400) - 2
                 d = (15 + M - d) Mod 30
                 'Nächster Sonntag ab 21.03  
                 Dim e As Integer = (6 + M) Mod 7
