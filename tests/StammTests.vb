@@ -2,14 +2,6 @@ Imports System.Drawing
 
 Public Class StammTests
 
-    ''' <summary>
-    ''' Form_Stamm is only hidden when it closes and would outlive the test; the harness answers
-    ''' each dialog instance once, so every test starts with a new one.
-    ''' </summary>
-    Public Sub New()
-        Run(Sub() Forms.Form_Stamm = Nothing)
-    End Sub
-
     <Fact>
     Public Sub SavingMoreThanTwoFlatsInTheDemoStoresTwo()
         StartProgram()
