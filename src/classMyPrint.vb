@@ -520,8 +520,8 @@ Public Class classMyPrint
             Dim yMittel As Single = cPrint.MaxHeight / 2
             Dim yTop As Single = cPrint.TopMargin
 
-            ' Everything drawn from here on is in millimetres. MeasureString results below are
-            ' therefore in mm too, which RowHeight relies on.
+            ' Everything drawn from here on is in millimetres. cPrint.MeasureString gives mm too,
+            ' which RowHeight relies on.
             .PageUnit = GraphicsUnit.Millimeter
             ' Must run before the PageNumber = 1 checks, because PrintHeader increments
             ' PageNumber.
@@ -544,7 +544,7 @@ Public Class classMyPrint
                 If Me.DateYesNo = True Then
 
                     If Me.Printdate Then
-                        rowsize = e.Graphics.MeasureString(m_Date, m_Font_11b)
+                        rowsize = cPrint.MeasureString(m_Date, e.Graphics, m_Font_11b)
                         cPrint.PrintRight(m_Date, e.Graphics, m_Font_11b, SolBr, cPrint.PageWidth - Convert.ToSingle(rowsize.Width) - 10, yPos(0))
                     End If
 
@@ -556,7 +556,7 @@ Public Class classMyPrint
                     If Me.PageNoAlignCenter Then
                         cPrint.PrintCenter(pnText, e.Graphics, Me.FontFoot, SolBr, cPrint.PageWidth / 2, yPos(4))
                     Else
-                        rowsize = e.Graphics.MeasureString(pnText, m_Font_11b)
+                        rowsize = cPrint.MeasureString(pnText, e.Graphics, m_Font_11b)
                         cPrint.PrintRight(pnText, e.Graphics, Me.FontFoot, SolBr, (cPrint.PageWidth - Convert.ToSingle(rowsize.Width)) - 15, yPos(4))
                     End If
                 End If
@@ -570,7 +570,7 @@ Public Class classMyPrint
             ' DocumentName was set by Print and selects the layout.
             Select Case Doc.DocumentName
                 Case "Buchungen_Grafik"    'Druck der gesamten Buchungen als Grafik .......................Druck der gesamten Buchungen als Grafik 
-                    rowsize = e.Graphics.MeasureString("X", m_Font_8n)
+                    rowsize = cPrint.MeasureString("X", e.Graphics, m_Font_8n)
                     ' Height of one 8-pt line in mm, plus 1 mm spacing.
                     Dim RowHeight As Single = rowsize.Height + 1
                     Sp(0) = 5
@@ -664,7 +664,7 @@ Public Class classMyPrint
                         ' needs at least one row.
                         druckText = ds.Tables("dsStamm").Rows(0).Item("Name")
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1), y1)
-                        rowsize = .MeasureString(druckText, m_Font_8n)
+                        rowsize = cPrint.MeasureString(druckText, e.Graphics, m_Font_8n)
                         Dim cellwidth As Single = rowsize.Width
 
                         druckText = ds.Tables("dsStamm").Rows(0).Item("Vorname")
@@ -678,7 +678,7 @@ Public Class classMyPrint
                         pMonat = pMonat + RowHeight
                         druckText = ds.Tables("dsStamm").Rows(0).Item("Plz")
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1), pMonat)
-                        rowsize = .MeasureString(druckText, m_Font_8n)
+                        rowsize = cPrint.MeasureString(druckText, e.Graphics, m_Font_8n)
                         cellwidth = rowsize.Width
                         druckText = ds.Tables("dsStamm").Rows(0).Item("Ort")
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1) + cellwidth, pMonat)
@@ -740,16 +740,16 @@ Public Class classMyPrint
                     End If
                 Case "Buchungen_Tabelle"   'Druck der gesamten Buchunge als Tabelle ...................Druck der gesamten Buchunge als Tabelle 
                     ' Column widths in mm for Name, Vorname, von, bis, Tage, Pers. and Wohnung,
-                    ' 180 mm in total, starting at xPos(1).
+                    ' 170 mm in total, starting at xPos(1), so the table ends at MaxWidth.
                     Sp(0) = 40
                     Sp(1) = 40
                     Sp(2) = 20
                     Sp(3) = 20
                     Sp(4) = 10
                     Sp(5) = 10
-                    Sp(6) = 40
+                    Sp(6) = 30
 
-                    rowsize = e.Graphics.MeasureString("X", m_Font_8n)
+                    rowsize = cPrint.MeasureString("X", e.Graphics, m_Font_8n)
                     Dim RowHeight As Single = rowsize.Height + 1
 
                     Dim vonMonat As DateTime
@@ -798,7 +798,7 @@ Public Class classMyPrint
 
                         druckText = ds.Tables("dsStamm").Rows(0).Item("Name")
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1), y1)
-                        rowsize = .MeasureString(druckText, m_Font_8n)
+                        rowsize = cPrint.MeasureString(druckText, e.Graphics, m_Font_8n)
                         Dim cellwidth As Single = rowsize.Width
 
                         druckText = ds.Tables("dsStamm").Rows(0).Item("Vorname")
@@ -809,7 +809,7 @@ Public Class classMyPrint
                         pMonat = pMonat + RowHeight
                         druckText = ds.Tables("dsStamm").Rows(0).Item("Plz")
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1), pMonat)
-                        rowsize = .MeasureString(druckText, m_Font_8n)
+                        rowsize = cPrint.MeasureString(druckText, e.Graphics, m_Font_8n)
                         cellwidth = rowsize.Width
                         druckText = ds.Tables("dsStamm").Rows(0).Item("Ort")
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1) + cellwidth, pMonat)
@@ -1176,7 +1176,7 @@ Public Class classMyPrint
 
                         ' hier wird der Text der Buchung gdruckt
                         If m_printNamen Then
-                            Dim txtwidth As Single = Gr.MeasureString(druckText, m_Font_8n).Width
+                            Dim txtwidth As Single = cPrint.MeasureString(druckText, Gr, m_Font_8n).Width
                             ' Text wider than its bar is moved to a numbered list, right-aligned
                             ' at xPos(5), one line per entry upwards from the grid top. Only "n)"
                             ' stays on the bar. PName restarts at 1 for every month.
