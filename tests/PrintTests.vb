@@ -1,0 +1,118 @@
+Imports System.Drawing
+Imports System.Drawing.Printing
+Imports System.Text.RegularExpressions
+
+Public Class PrintTests
+
+    ''' <summary>
+    ''' Two flats with bookings in July, August and December 2025, one stay crossing the end of July.
+    ''' </summary>
+    Private Shared Sub Seed()
+        StartProgram()
+        Query("UPDATE FeWo_Namen SET Name = 'Seeblick' WHERE Nummer = 1")
+        Query("UPDATE FeWo_Namen SET Name = 'Waldrand' WHERE Nummer = 2")
+        Book(1, "Lang", "Max", 2, 0, New Date(2025, 7, 10), New Date(2025, 7, 14))
+        Book(1, "Kurz", "Eva", 2, 1, New Date(2025, 7, 28), New Date(2025, 8, 3))
+        Book(2, "Berg", "Anna", 1, 2, New Date(2025, 8, 5), New Date(2025, 8, 12))
+        Book(2, "Nord", "Udo", 2, 2, New Date(2025, 12, 27), New Date(2025, 12, 30))
+    End Sub
+
+    Private Shared Sub Book(flat As Integer, name As String, vorname As String, erw As Integer, kin As Integer, von As Date, bis As Date)
+        Query("INSERT INTO FeWo" & flat & " (Name, Vorname, Strasse, Plz, Ort, AnzErw, AnzKin, Anreisetag, Abreisetag, Bettzeug) VALUES (?, ?, 'Weg 2', '11111', 'Kiel', ?, ?, ?, ?, 0)", name, vorname, erw, kin, von, bis)
+    End Sub
+
+    ''' <summary>Runs a program and returns what it writes.</summary>
+    Private Shared Function Output(file As String, args As String) As String
+        Using p As Process = Process.Start(New ProcessStartInfo(file, args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Output = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub BookingsPrintAsTableOnThePdfPrinterAndCancelPrintsNothing()
+        Seed()
+        ' The demo watermark turns the top of a PDF page into a picture: bookings from January to
+        ' March push the tables of July and August below it, where their text can be read.
+        For m = 1 To 3
+            Book(2, "Ost", "Ida", 1, 0, New Date(2025, m, 10), New Date(2025, m, 12))
+        Next
+        Dim pdfFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim before As String() = Directory.GetFiles(pdfFolder)
+        Expect(Sub(f)
+                   Dim booking = CType(f, Form_PrintBooking)
+                   booking.CB_Jahr.SelectedItem = 2025
+                   booking.RB_Tabelle.Checked = True
+                   Expect(Sub(start) CType(start, Form_PrintStart).Btn_cancel.PerformClick())
+                   booking.Btn_Print.PerformClick()
+                   Expect(Sub(start) CType(start, Form_PrintStart).Btn_ok.PerformClick())
+                   booking.Btn_Print.PerformClick()
+               End Sub)
+        Run(Sub() Forms.Form_start.Mnu_PrintBooking.PerformClick())
+        Assert.True(AllAnswered())
+        Assert.Empty(Messages.Skip(2))
+
+        ' cups-pdf writes each job as a file into ~/PDF once the job has left the queue.
+        Dim printed As String() = {}
+        For i = 1 To 150
+            Threading.Thread.Sleep(200)
+            printed = Directory.GetFiles(pdfFolder).Except(before).ToArray
+            If printed.Length > 0 AndAlso Output("lpstat", "-o").Trim = "" Then Exit For
+        Next
+        Dim texts = printed.Select(Function(pdf) Regex.Replace(Output("pdftotext", "-raw " & pdf & " -"), "\s+", " ")).ToList
+        For Each pdf In printed
+            File.Delete(pdf)
+        Next
+        Dim text As String = Assert.Single(texts.Where(Function(t) t.Contains("Seeblick")))
+        ' Nights per month: the stay from 28.07. to 03.08. counts 4 nights in July and 2 in August.
+        Assert.Contains("Kurz Eva 28.07.2025 31.07.2025 4 3 Seeblick", text)
+        Assert.Contains("Kurz Eva 01.08.2025 03.08.2025 2 3 Seeblick", text)
+        Assert.Contains("Berg Anna 05.08.2025 12.08.2025 7 3 Waldrand", text)
+    End Sub
+
+    ''' <summary>
+    ''' How many bookings the page shows: the plan draws the bars of a job in the colours yellow-green,
+    ''' blue-violet, coral, gold and medium blue, in this order.
+    ''' </summary>
+    Private Shared Function Bars(page As Bitmap) As Integer
+        Dim colours As New HashSet(Of Integer)({Color.YellowGreen, Color.BlueViolet, Color.Coral, Color.Gold, Color.MediumBlue}.Select(Function(c) c.ToArgb))
+        Dim found As New HashSet(Of Integer)
+        For x = 0 To page.Width - 1 Step 2
+            For y = 0 To page.Height - 1 Step 2
+                If colours.Contains(page.GetPixel(x, y).ToArgb) Then found.Add(page.GetPixel(x, y).ToArgb)
+            Next
+        Next
+        Return found.Count
+    End Function
+
+    ''' <summary>Previews the plan of 2025 and tells for each page how many bookings it shows.</summary>
+    Private Shared Function PreviewPages(halbjahr As Integer) As Integer()
+        Dim pages As New List(Of Integer)
+        Expect(Sub(start)
+                   CType(start, Form_PrintStart).CB_Preview.Checked = True
+                   Expect(Sub(preview)
+                              Dim control = CType(preview, PrintPreviewDialog).PrintPreviewControl
+                              control.Refresh()
+                              For Each page As PreviewPageInfo In Field(control, "page_infos")
+                                  pages.Add(Bars(page.Image))
+                              Next
+                              preview.Close()
+                          End Sub)
+                   CType(start, Form_PrintStart).Btn_ok.PerformClick()
+               End Sub)
+        Run(Sub() Forms.Form_start.Drucken("Belegungsplan", False, False, False, False, "Buchungen_Grafik", False, 2025, halbjahr, False, True, "", False, False))
+        Assert.True(AllAnswered())
+        Return pages.ToArray
+    End Function
+
+    <Fact>
+    Public Sub HalfYearsPrintTheirSixMonthsOnOnePage()
+        Seed()
+        ' Five bars: two in July, two in August (one stay crossing the month end), one in December.
+        Assert.Equal({0, 5}, PreviewPages(0))
+        Assert.Equal({0}, PreviewPages(1))
+        Assert.Equal({5}, PreviewPages(2))
+        Assert.Empty(Messages.Skip(2))
+    End Sub
+
+End Class
