@@ -12,6 +12,7 @@ Friend Module UI
     Private ReadOnly Work As New BlockingCollection(Of Action)
     Private ReadOnly Answers As New Queue(Of Action(Of Form))
     Private ReadOnly Answered As New HashSet(Of Form)
+    Private ReadOnly Seen As New List(Of Form)
     ''' <summary>The texts of the message boxes answered, and of the dialogs that no test expected.</summary>
     Public ReadOnly Messages As New List(Of String)
     Private UiThread As Thread
@@ -49,6 +50,9 @@ Friend Module UI
 
     Private Sub Pump()
         Ticker = New System.Windows.Forms.Timer With {.Interval = 100, .Enabled = True}
+        ' Mono finalizes the dialogs left undisposed when the process ends, after the fonts of
+        ' their owners, and then fails in the owners' layout: their finalizers are not needed.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Seen.ForEach(AddressOf GC.SuppressFinalize)
         Dim action As Action = Nothing
         Do
             If Work.TryTake(action, 20) Then action() Else Application.DoEvents()
@@ -60,6 +64,7 @@ Friend Module UI
         Answered.RemoveWhere(Function(f) Not f.Visible)
         If dialog Is Nothing OrElse Answered.Contains(dialog) Then Return
         Answered.Add(dialog)
+        Seen.Add(dialog)
         If Answers.Count = 0 Then
             Messages.Add("unerwartet: " & dialog.GetType.Name & " " & MessageText(dialog))
             dialog.DialogResult = DialogResult.Cancel
