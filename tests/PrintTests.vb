@@ -38,7 +38,7 @@ Public Class PrintTests
             Book(2, "Ost", "Ida", 1, 0, New Date(2025, m, 10), New Date(2025, m, 12))
         Next
         Dim pdfFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim before As String() = Directory.GetFiles(pdfFolder)
+        Dim before As String() = Directory.CreateDirectory(pdfFolder).GetFiles.Select(Function(f) f.FullName).ToArray
         Expect(Sub(f)
                    Dim booking = CType(f, Form_PrintBooking)
                    booking.CB_Jahr.SelectedItem = 2025

@@ -31,4 +31,33 @@ Public Class StartTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub CombosMoveTheThreeMonthsAcrossTheYearEnd()
+        StartProgram()
+        ShowMonth(1, 2026)
+        Run(Sub()
+                Dim start = Forms.Form_start
+                Assert.Equal({"Dezember", "Januar", "Februar"}, {start.Controls("Lbl_Monat_Prev").Text, start.Controls("Lbl_Monat_Akt").Text, start.Controls("Lbl_Monat_Next").Text})
+                Dim february() As Label = Field(start, "Lbl_Tag_Next")
+                Assert.True(february(27).Visible)
+                Assert.False(february(28).Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BeendenClosesTheMainWindowByMenuAndButton()
+        StartProgram()
+        Run(Sub()
+                Dim start = Forms.Form_start
+                start.Mnu_beenden.PerformClick()
+                Assert.True(start.IsDisposed)
+            End Sub)
+        StartProgram()
+        Run(Sub()
+                Dim start = Forms.Form_start
+                CType(start.Controls("Btn_beenden"), Button).PerformClick()
+                Assert.True(start.IsDisposed)
+            End Sub)
+    End Sub
+
 End Class
