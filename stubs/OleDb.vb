@@ -37,10 +37,7 @@ Namespace Global.System.Data.OleDb
         ''' <summary>
         ''' Takes a Jet connection string and keeps only its Data Source for SQLite.
         ''' </summary>
-        Public Property ConnectionString As String
-            Get
-                Return Inner.ConnectionString
-            End Get
+        Public WriteOnly Property ConnectionString As String
             Set(ByVal value As String)
                 Dim builder As New Common.DbConnectionStringBuilder
                 builder.ConnectionString = value
@@ -90,10 +87,7 @@ Namespace Global.System.Data.OleDb
             Inner = New SqliteCommand(cmdText, connection.Inner)
         End Sub
 
-        Public Property CommandText As String
-            Get
-                Return Inner.CommandText
-            End Get
+        Public WriteOnly Property CommandText As String
             Set(ByVal value As String)
                 Inner.CommandText = value
             End Set
