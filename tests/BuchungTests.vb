@@ -5,10 +5,6 @@ Public Class BuchungTests
     Private ReadOnly Tag As Date = Today.AddDays(70)
     Private Const Guest As String = "INSERT INTO Gaeste (Name, Vorname, Strasse, Plz, Ort) VALUES ('Kurz', 'Eva', 'Weg 2', '11111', 'Kiel')"
 
-    Private Sub Seed(ByVal flat As Integer, ByVal arrival As Date, ByVal departure As Date)
-        Query("INSERT INTO FeWo" & flat & " (Name, Vorname, Strasse, Plz, Ort, AnzErw, AnzKin, Anreisetag, Abreisetag, Bettzeug) VALUES ('Kurz', 'Eva', 'Weg 2', '11111', 'Kiel', 2, 1, ?, ?, 1)", arrival, departure)
-    End Sub
-
     ''' <summary>Books three nights through "neue Buchung", answering that many messages.</summary>
     Private Sub Book(ByVal s As Form_SelBuchung, ByVal flat As Integer, ByVal arrival As Date, Optional ByVal messages As Integer = 0)
         Expect(Sub(f)
@@ -62,7 +58,7 @@ Public Class BuchungTests
         StartProgram()
         Query(Guest)
         For i As Integer = 0 To 3
-            Seed(1, Tag.AddDays(10 * i), Tag.AddDays(10 * i + 3))
+            AddBooking(1, Tag.AddDays(10 * i), Tag.AddDays(10 * i + 3))
         Next
         ShowMonth(Tag.Month, Tag.Year)
         Expect(Sub(f)
@@ -83,7 +79,7 @@ Public Class BuchungTests
     Public Sub DeletingWarnsUntilTheWarningIsTurnedOff()
         StartProgram()
         For i As Integer = 0 To 2
-            Seed(1, Tag.AddDays(4 * i), Tag.AddDays(4 * i + 3))
+            AddBooking(1, Tag.AddDays(4 * i), Tag.AddDays(4 * i + 3))
         Next
         ShowMonth(Tag.Month, Tag.Year)
         Dim warnings As New List(Of String)
@@ -123,7 +119,7 @@ Public Class BuchungTests
         Dim folder As String = StartProgram()
         Dim y As Integer = Today.Year
         Prices(folder, True)
-        Seed(2, New Date(y, 6, 28), New Date(y, 7, 3))
+        AddBooking(2, New Date(y, 6, 28), New Date(y, 7, 3))
         Dim start As Date = Now
         Expect(Sub(f)
                    Dim s = CType(f, Form_SelBuchung)

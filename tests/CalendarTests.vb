@@ -2,10 +2,6 @@ Imports System.Drawing
 
 Public Class CalendarTests
 
-    Private Sub Book(ByVal flat As Integer, ByVal arrival As Date, ByVal departure As Date)
-        Query("INSERT INTO FeWo" & flat & " (Name, Vorname, Ort, AnzErw, AnzKin, Anreisetag, Abreisetag, Bettzeug) VALUES ('Gast', 'Eva', 'Kiel', 2, 0, ?, ?, 0)", arrival, departure)
-    End Sub
-
     Private Function Days(ByVal name As String) As TextBox()
         Return Field(Forms.Form_start, name)
     End Function
@@ -17,9 +13,9 @@ Public Class CalendarTests
     <Fact>
     Public Sub StaysAcrossMonthAndYearEndAreColouredInEachMonthAndChangeoverDaysRed()
         StartProgram()
-        Book(1, New Date(2025, 12, 29), New Date(2026, 1, 2))
-        Book(1, New Date(2026, 1, 2), New Date(2026, 1, 5))
-        Book(2, New Date(2026, 1, 30), New Date(2026, 2, 2))
+        AddBooking(1, New Date(2025, 12, 29), New Date(2026, 1, 2))
+        AddBooking(1, New Date(2026, 1, 2), New Date(2026, 1, 5))
+        AddBooking(2, New Date(2026, 1, 30), New Date(2026, 2, 2))
         ShowMonth(1, 2026)
         Run(Sub()
                 Assert.Equal(Color.YellowGreen, Days("TB_FeWo_Prev")(28).BackColor)

@@ -15,7 +15,7 @@ Public Class FileMenuTests
     <Fact>
     Public Sub LoadingADatabaseEndsTheProgramAndTheNextStartShowsItsBookings()
         Dim source As String = Path.Combine(StartProgram(), "db.fre")
-        Query("INSERT INTO FeWo1 (Name, Vorname, Strasse, Plz, Ort, AnzErw, AnzKin, Anreisetag, Abreisetag, Bettzeug) VALUES ('Kurz', 'Eva', 'Weg 2', '11111', 'Kiel', 2, 0, ?, ?, 0)", New Date(2025, 11, 10), New Date(2025, 11, 14))
+        AddBooking(1, New Date(2025, 11, 10), New Date(2025, 11, 14))
         Dim folder As String = StartProgram()
         Dim result = Job("Mnu_LoadDatabase", folder, source, "Yes", "OK")
         Assert.EndsWith("überschrieben werden?" & vbLf & "Programm muss neu gestartet werden!", result.Output)

@@ -11,14 +11,10 @@ Public Class PrintTests
         StartProgram()
         Query("UPDATE FeWo_Namen SET Name = 'Seeblick' WHERE Nummer = 1")
         Query("UPDATE FeWo_Namen SET Name = 'Waldrand' WHERE Nummer = 2")
-        Book(1, "Lang", "Max", 2, 0, New Date(2025, 7, 10), New Date(2025, 7, 14))
-        Book(1, "Kurz", "Eva", 2, 1, New Date(2025, 7, 28), New Date(2025, 8, 3))
-        Book(2, "Berg", "Anna", 1, 2, New Date(2025, 8, 5), New Date(2025, 8, 12))
-        Book(2, "Nord", "Udo", 2, 2, New Date(2025, 12, 27), New Date(2025, 12, 30))
-    End Sub
-
-    Private Shared Sub Book(flat As Integer, name As String, vorname As String, erw As Integer, kin As Integer, von As Date, bis As Date)
-        Query("INSERT INTO FeWo" & flat & " (Name, Vorname, Strasse, Plz, Ort, AnzErw, AnzKin, Anreisetag, Abreisetag, Bettzeug) VALUES (?, ?, 'Weg 2', '11111', 'Kiel', ?, ?, ?, ?, 0)", name, vorname, erw, kin, von, bis)
+        AddBooking(1, New Date(2025, 7, 10), New Date(2025, 7, 14), "Lang", "Max", 2, 0, False)
+        AddBooking(1, New Date(2025, 7, 28), New Date(2025, 8, 3), "Kurz", "Eva", 2, 1, False)
+        AddBooking(2, New Date(2025, 8, 5), New Date(2025, 8, 12), "Berg", "Anna", 1, 2, False)
+        AddBooking(2, New Date(2025, 12, 27), New Date(2025, 12, 30), "Nord", "Udo", 2, 2, False)
     End Sub
 
     ''' <summary>Runs a program and returns what it writes.</summary>
@@ -35,7 +31,7 @@ Public Class PrintTests
         ' The demo watermark turns the top of a PDF page into a picture: bookings from January to
         ' March push the tables of July and August below it, where their text can be read.
         For m = 1 To 3
-            Book(2, "Ost", "Ida", 1, 0, New Date(2025, m, 10), New Date(2025, m, 12))
+            AddBooking(2, New Date(2025, m, 10), New Date(2025, m, 12), "Ost", "Ida", 1, 0, False)
         Next
         Dim pdfFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim before As String() = Directory.CreateDirectory(pdfFolder).GetFiles.Select(Function(f) f.FullName).ToArray

@@ -20,7 +20,7 @@ Public Class StartTests
     <Fact>
     Public Sub BookingsOfTheChosenMonthAreColouredWithTheirGuestInTheTooltip()
         StartProgram()
-        Query("INSERT INTO FeWo2 (Name, Vorname, Strasse, Plz, Ort, AnzErw, AnzKin, Anreisetag, Abreisetag, Bettzeug) VALUES ('Kurz', 'Eva', 'Weg 2', '11111', 'Kiel', 2, 1, ?, ?, 1)", New Date(2025, 11, 10), New Date(2025, 11, 14))
+        AddBooking(2, New Date(2025, 11, 10), New Date(2025, 11, 14))
         ShowMonth(11, 2025)
         Run(Sub()
                 Dim start = Forms.Form_start

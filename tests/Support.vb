@@ -142,6 +142,13 @@ Friend Module UI
         Return table
     End Function
 
+    ''' <summary>A booking of a guest from Kiel put straight into table FeWo&lt;flat&gt;.</summary>
+    Public Sub AddBooking(ByVal flat As Integer, ByVal arrival As Date, ByVal departure As Date, Optional ByVal name As String = "Kurz",
+                          Optional ByVal vorname As String = "Eva", Optional ByVal erw As Integer = 2, Optional ByVal kin As Integer = 1, Optional ByVal bettzeug As Boolean = True)
+        Query("INSERT INTO FeWo" & flat & " (Name, Vorname, Strasse, Plz, Ort, AnzErw, AnzKin, Anreisetag, Abreisetag, Bettzeug) VALUES (?, ?, 'Weg 2', '11111', 'Kiel', ?, ?, ?, ?, ?)",
+              name, vorname, erw, kin, arrival, departure, bettzeug)
+    End Sub
+
     ''' <summary>
     ''' Starts the program as a user does on a first start, with its data folder under a new
     ''' temporary folder: the program says that the folder is missing, creates it from the files
