@@ -490,8 +490,8 @@ Public Class classMyPrint
             Dim Sp() As Int32 = {7, 7, 7, 7, 7, 7, 7, 7, 7, 7, 7}
             Dim OleDbDataAdapter1 As New OleDb.OleDbDataAdapter
             ' The upper bound is Max_AnzWohnungen, so the array holds Max_AnzWohnungen + 1
-            ' entries.
-            Dim FeWoNamen(ModuleAllg.Max_AnzWohnungen) As String
+            ' entries. Filled on the first page, it keeps the names for the later pages.
+            Static FeWoNamen(ModuleAllg.Max_AnzWohnungen) As String
             Dim pMonat As Integer
             Dim sqlString As String
             Dim druckText As String
@@ -1111,9 +1111,9 @@ Public Class classMyPrint
                     End Select
 
                     PenLines = New Pen(PenColor, 2)
-                    ' k is the first bar day and l is the day where the text starts. Only the
-                    ' month is compared, not the year.
-                    If ds.Tables(sTable).Rows(i).Item("Anreisetag").month = Monat Then
+                    ' k is the first bar day and l is the day where the text starts. Month and
+                    ' year are compared with the month drawn.
+                    If ds.Tables(sTable).Rows(i).Item("Anreisetag").month = Monat And ds.Tables(sTable).Rows(i).Item("Anreisetag").year = m_Jahr Then
                         k = ds.Tables(sTable).Rows(i).Item("Anreisetag").day
                         l = k
                         ' CByte throws an OverflowException if adults plus children exceed 255.
@@ -1123,7 +1123,7 @@ Public Class classMyPrint
                             druckText = druckText & "; Bettwäsche"
                         End If
                         isInMonth = True
-                    ElseIf ds.Tables(sTable).Rows(i).Item("Abreisetag").month = Monat Then
+                    ElseIf ds.Tables(sTable).Rows(i).Item("Abreisetag").month = Monat And ds.Tables(sTable).Rows(i).Item("Abreisetag").year = m_Jahr Then
                         ' A booking that arrived in an earlier month starts at day 1 of this
                         ' month.
                         k = 1
@@ -1139,10 +1139,10 @@ Public Class classMyPrint
                     End If
 
                     'Wurde die Abreise gefunden ???Abreuse ???Abreise Enddatum
-                    If ds.Tables(sTable).Rows(i).Item("Abreisetag").month = Monat Then
+                    If ds.Tables(sTable).Rows(i).Item("Abreisetag").month = Monat And ds.Tables(sTable).Rows(i).Item("Abreisetag").year = m_Jahr Then
                         j = ds.Tables(sTable).Rows(i).Item("Abreisetag").day
                         isInMonth = True
-                    ElseIf ds.Tables(sTable).Rows(i).Item("Anreisetag").month = Monat Then
+                    ElseIf ds.Tables(sTable).Rows(i).Item("Anreisetag").month = Monat And ds.Tables(sTable).Rows(i).Item("Anreisetag").year = m_Jahr Then
                         ' A booking that leaves in a later month runs to the last day of this
                         ' month.
                         j = AnzTage
@@ -1156,12 +1156,12 @@ Public Class classMyPrint
                         ' Rows are ordered by arrival, so i - 1 is the previous booking of the
                         ' same apartment. If it departs on this arrival day, that changeover day
                         ' is drawn red and this bar starts a day later.
-                        If i > 0 AndAlso k = (ds.Tables(sTable).Rows(i - 1).Item("Abreisetag").day) Then
+                        If i > 0 AndAlso DateSerial(m_Jahr, Monat, k) = ds.Tables(sTable).Rows(i - 1).Item("Abreisetag") Then
                             cPrint.DrawLine(Gr, PenRed, xPos(2) + ((k - 1) * Spaltenbreite), y, xPos(2) + (k * Spaltenbreite), y)
                             k = k + 1
                         End If
                         'Beginn sofort weiter laufende Buchung  ???cont Buchung
-                        If i < ds.Tables(sTable).Rows.Count - 1 AndAlso j = (ds.Tables(sTable).Rows(i + 1).Item("Anreisetag").day) Then
+                        If i < ds.Tables(sTable).Rows.Count - 1 AndAlso DateSerial(m_Jahr, Monat, j) = ds.Tables(sTable).Rows(i + 1).Item("Anreisetag") Then
                             j = j - 1
                         End If
                         'Zeichne die Linie für die jeweilige Buchung

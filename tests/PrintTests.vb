@@ -29,8 +29,9 @@ Public Class PrintTests
     Public Sub BookingsPrintAsTableOnThePdfPrinterAndCancelPrintsNothing()
         Seed()
         ' The demo watermark turns the top of a PDF page into a picture: bookings from January to
-        ' March push the tables of July and August below it, where their text can be read.
-        For m = 1 To 3
+        ' June push the table of July below it on page 1, and August onto page 2, where the text of
+        ' both can be read.
+        For m = 1 To 6
             AddBooking(2, New Date(2025, m, 10), New Date(2025, m, 12), "Ost", "Ida", 1, 0, False)
         Next
         Dim pdfFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
@@ -55,42 +56,47 @@ Public Class PrintTests
             printed = Directory.GetFiles(pdfFolder).Except(before).ToArray
             If printed.Length > 0 AndAlso Output("lpstat", "-o").Trim = "" Then Exit For
         Next
-        Dim texts = printed.Select(Function(pdf) Regex.Replace(Output("pdftotext", "-raw " & pdf & " -"), "\s+", " ")).ToList
+        ' pdftotext ends each page with a form feed.
+        Dim texts = printed.Select(Function(pdf) Output("pdftotext", "-raw " & pdf & " -").Split(ChrW(12)).Select(Function(page) Regex.Replace(page, "\s+", " ")).ToArray).ToList
         For Each pdf In printed
             File.Delete(pdf)
         Next
-        Dim text As String = Assert.Single(texts.Where(Function(t) t.Contains("Seeblick")))
+        Dim pages As String() = Assert.Single(texts.Where(Function(t) t(0).Contains("Seeblick")))
         ' Nights per month: the stay from 28.07. to 03.08. counts 4 nights in July and 2 in August.
-        Assert.Contains("Kurz Eva 28.07.2025 31.07.2025 4 3 Seeblick", text)
-        Assert.Contains("Kurz Eva 01.08.2025 03.08.2025 2 3 Seeblick", text)
-        Assert.Contains("Berg Anna 05.08.2025 12.08.2025 7 3 Waldrand", text)
+        Assert.Contains("Kurz Eva 28.07.2025 31.07.2025 4 3 Seeblick", pages(0))
+        ' Page 2 names the flats too.
+        Assert.Contains("Kurz Eva 01.08.2025 03.08.2025 2 3 Seeblick", pages(1))
+        Assert.Contains("Berg Anna 05.08.2025 12.08.2025 7 3 Waldrand", pages(1))
     End Sub
 
     ''' <summary>
-    ''' How many bookings the page shows: the plan draws the bars of a job in the colours yellow-green,
-    ''' blue-violet, coral, gold and medium blue, in this order.
+    ''' How many bookings the page shows, or with a day, how many cross the middle of that day's
+    ''' column: the plan draws the bars of a job in ten colours, one after the other, and day d
+    ''' from 40 + 5 d to 45 + 5 d mm; the preview draws its pages at 96 dots an inch.
     ''' </summary>
-    Private Shared Function Bars(page As Bitmap) As Integer
-        Dim colours As New HashSet(Of Integer)({Color.YellowGreen, Color.BlueViolet, Color.Coral, Color.Gold, Color.MediumBlue}.Select(Function(c) c.ToArgb))
+    Private Shared Function Bars(page As Bitmap, Optional day As Integer = 0) As Integer
+        Dim colours As New HashSet(Of Integer)({Color.YellowGreen, Color.BlueViolet, Color.Coral, Color.Gold, Color.MediumBlue,
+                                                Color.GreenYellow, Color.Magenta, Color.SlateGray, Color.Orange, Color.SandyBrown}.Select(Function(c) c.ToArgb))
         Dim found As New HashSet(Of Integer)
-        For x = 0 To page.Width - 1 Step 2
-            For y = 0 To page.Height - 1 Step 2
+        Dim mm As Single = 96 / 25.4
+        For x = If(day = 0, 0, CInt((41.5 + 5 * day) * mm)) To If(day = 0, page.Width - 1, CInt((43.5 + 5 * day) * mm)) Step 2
+            For y = 0 To page.Height - 1
                 If colours.Contains(page.GetPixel(x, y).ToArgb) Then found.Add(page.GetPixel(x, y).ToArgb)
             Next
         Next
         Return found.Count
     End Function
 
-    ''' <summary>Previews the plan of 2025 and tells for each page how many bookings it shows.</summary>
-    Private Shared Function PreviewPages(halbjahr As Integer) As Integer()
-        Dim pages As New List(Of Integer)
+    ''' <summary>Previews the plan of 2025 and returns its pages.</summary>
+    Private Shared Function PreviewPages(halbjahr As Integer) As Bitmap()
+        Dim pages As New List(Of Bitmap)
         Expect(Sub(start)
                    CType(start, Form_PrintStart).CB_Preview.Checked = True
                    Expect(Sub(preview)
                               Dim control = CType(preview, PrintPreviewDialog).PrintPreviewControl
                               control.Refresh()
                               For Each page As PreviewPageInfo In Field(control, "page_infos")
-                                  pages.Add(Bars(page.Image))
+                                  pages.Add(New Bitmap(page.Image))
                               Next
                               preview.Close()
                           End Sub)
@@ -105,9 +111,29 @@ Public Class PrintTests
     Public Sub HalfYearsPrintTheirSixMonthsOnOnePage()
         Seed()
         ' Five bars: two in July, two in August (one stay crossing the month end), one in December.
-        Assert.Equal({0, 5}, PreviewPages(0))
-        Assert.Equal({0}, PreviewPages(1))
-        Assert.Equal({5}, PreviewPages(2))
+        Assert.Equal({0, 5}, PreviewPages(0).Select(Function(p) Bars(p)))
+        Assert.Equal({0}, PreviewPages(1).Select(Function(p) Bars(p)))
+        Assert.Equal({5}, PreviewPages(2).Select(Function(p) Bars(p)))
+        Assert.Empty(Messages.Skip(2))
+    End Sub
+
+    <Fact>
+    Public Sub StaysOverNewYearAndChangeoversAreDrawnOnTheirOwnDates()
+        StartProgram()
+        ' Stays over New Year, each drawn only in the months of 2025.
+        AddBooking(1, New Date(2024, 12, 29), New Date(2025, 1, 2))
+        AddBooking(2, New Date(2025, 12, 28), New Date(2026, 1, 3))
+        ' Two stays leaving and arriving on the 25th of different months, then a changeover on 30.05.
+        AddBooking(2, New Date(2025, 1, 20), New Date(2025, 1, 25))
+        AddBooking(2, New Date(2025, 5, 25), New Date(2025, 5, 30))
+        AddBooking(2, New Date(2025, 5, 30), New Date(2025, 6, 2))
+        Dim pages As Bitmap() = PreviewPages(0)
+        ' January to June: the stay from 2024 in January, the stays of flat 2 (the last one in May
+        ' and June); July to December: the stay into 2026, in December.
+        Assert.Equal({5, 1}, pages.Select(Function(p) Bars(p)))
+        ' Both bars reach the 25th; on the changeover day neither bar is drawn, only its mark.
+        Assert.Equal(2, Bars(pages(0), 25))
+        Assert.Equal(0, Bars(pages(0), 30))
         Assert.Empty(Messages.Skip(2))
     End Sub
 
