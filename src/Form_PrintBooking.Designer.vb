@@ -38,8 +38,6 @@ Partial Class Form_PrintBooking
         Me.CB_Datum = New System.Windows.Forms.CheckBox()
         Me.CB_Seite = New System.Windows.Forms.CheckBox()
         Me.CB_Fusszeile = New System.Windows.Forms.CheckBox()
-        Me.CB_Logo = New System.Windows.Forms.CheckBox()
-        Me.CB_Kommentar = New System.Windows.Forms.CheckBox()
         Me.CB_smallMargins = New System.Windows.Forms.CheckBox()
         Me.CB_Landscape = New System.Windows.Forms.CheckBox()
         Me.Btn_Cancel = New System.Windows.Forms.Button()
@@ -213,61 +211,41 @@ Partial Class Form_PrintBooking
         Me.CB_Fusszeile.Text = "Fußzeile drucken"
         Me.CB_Fusszeile.UseVisualStyleBackColor = True
         '
-        'CB_Logo
-        '
-        Me.CB_Logo.AutoSize = True
-        Me.CB_Logo.Location = New System.Drawing.Point(12, 232)
-        Me.CB_Logo.Name = "CB_Logo"
-        Me.CB_Logo.Size = New System.Drawing.Size(84, 17)
-        Me.CB_Logo.TabIndex = 10
-        Me.CB_Logo.Text = "Logo drucken"
-        Me.CB_Logo.UseVisualStyleBackColor = True
-        '
-        'CB_Kommentar
-        '
-        Me.CB_Kommentar.AutoSize = True
-        Me.CB_Kommentar.Location = New System.Drawing.Point(164, 232)
-        Me.CB_Kommentar.Name = "CB_Kommentar"
-        Me.CB_Kommentar.Size = New System.Drawing.Size(119, 17)
-        Me.CB_Kommentar.TabIndex = 11
-        Me.CB_Kommentar.Text = "Kommentar drucken"
-        Me.CB_Kommentar.UseVisualStyleBackColor = True
-        '
         'CB_smallMargins
         '
         Me.CB_smallMargins.AutoSize = True
-        Me.CB_smallMargins.Location = New System.Drawing.Point(12, 255)
+        Me.CB_smallMargins.Location = New System.Drawing.Point(12, 232)
         Me.CB_smallMargins.Name = "CB_smallMargins"
         Me.CB_smallMargins.Size = New System.Drawing.Size(98, 17)
-        Me.CB_smallMargins.TabIndex = 12
+        Me.CB_smallMargins.TabIndex = 10
         Me.CB_smallMargins.Text = "schmale Ränder"
         Me.CB_smallMargins.UseVisualStyleBackColor = True
         '
         'CB_Landscape
         '
         Me.CB_Landscape.AutoSize = True
-        Me.CB_Landscape.Location = New System.Drawing.Point(164, 255)
+        Me.CB_Landscape.Location = New System.Drawing.Point(164, 232)
         Me.CB_Landscape.Name = "CB_Landscape"
         Me.CB_Landscape.Size = New System.Drawing.Size(70, 17)
-        Me.CB_Landscape.TabIndex = 13
+        Me.CB_Landscape.TabIndex = 11
         Me.CB_Landscape.Text = "Querformat"
         Me.CB_Landscape.UseVisualStyleBackColor = True
         '
         'Btn_Cancel
         '
-        Me.Btn_Cancel.Location = New System.Drawing.Point(140, 288)
+        Me.Btn_Cancel.Location = New System.Drawing.Point(140, 265)
         Me.Btn_Cancel.Name = "Btn_Cancel"
         Me.Btn_Cancel.Size = New System.Drawing.Size(79, 29)
-        Me.Btn_Cancel.TabIndex = 15
+        Me.Btn_Cancel.TabIndex = 13
         Me.Btn_Cancel.Text = "schließen"
         Me.Btn_Cancel.UseVisualStyleBackColor = True
         '
         'Btn_Print
         '
-        Me.Btn_Print.Location = New System.Drawing.Point(225, 288)
+        Me.Btn_Print.Location = New System.Drawing.Point(225, 265)
         Me.Btn_Print.Name = "Btn_Print"
         Me.Btn_Print.Size = New System.Drawing.Size(79, 29)
-        Me.Btn_Print.TabIndex = 14
+        Me.Btn_Print.TabIndex = 12
         Me.Btn_Print.Text = "Drucken"
         Me.Btn_Print.UseVisualStyleBackColor = True
         '
@@ -275,13 +253,11 @@ Partial Class Form_PrintBooking
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(316, 330)
+        Me.ClientSize = New System.Drawing.Size(316, 307)
         Me.Controls.Add(Me.Btn_Print)
         Me.Controls.Add(Me.Btn_Cancel)
         Me.Controls.Add(Me.CB_Landscape)
         Me.Controls.Add(Me.CB_smallMargins)
-        Me.Controls.Add(Me.CB_Kommentar)
-        Me.Controls.Add(Me.CB_Logo)
         Me.Controls.Add(Me.CB_Fusszeile)
         Me.Controls.Add(Me.CB_Seite)
         Me.Controls.Add(Me.CB_Datum)
@@ -321,8 +297,6 @@ Partial Class Form_PrintBooking
     Friend WithEvents CB_Datum As CheckBox
     Friend WithEvents CB_Seite As CheckBox
     Friend WithEvents CB_Fusszeile As CheckBox
-    Friend WithEvents CB_Logo As CheckBox
-    Friend WithEvents CB_Kommentar As CheckBox
     Friend WithEvents CB_smallMargins As CheckBox
     Friend WithEvents CB_Landscape As CheckBox
     Friend WithEvents Btn_Cancel As Button

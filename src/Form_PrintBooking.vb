@@ -25,7 +25,7 @@ Public Class Form_PrintBooking
         If RB_Halbjahr2.Checked Then Halbjahr = 2
         If RB_Tabelle.Checked Then DokumentName = "Buchungen_Tabelle"
 
-        If Form_start.Drucken(TB_Header.Text & " " & CB_Jahr.Text, CB_Datum.Checked, CB_Logo.Checked, CB_Kommentar.Checked, CB_Fusszeile.Checked, DokumentName, CB_Namen.Checked, CB_Jahr.SelectedItem, Halbjahr, CB_Seite.Checked, CB_Header.Checked, String.Empty, CB_smallMargins.Checked, CB_Landscape.Checked) Then
+        If Form_start.Drucken(TB_Header.Text & " " & CB_Jahr.Text, CB_Datum.Checked, False, False, CB_Fusszeile.Checked, DokumentName, CB_Namen.Checked, CB_Jahr.SelectedItem, Halbjahr, CB_Seite.Checked, CB_Header.Checked, String.Empty, CB_smallMargins.Checked, CB_Landscape.Checked) Then
             Me.Close()
         End If
     End Sub
