@@ -51,12 +51,11 @@ Module ModuleAllg
         Dim AnzHaupttage As Long
         Dim AnzNebentage As Long
 
-        ' Only the day and month of the stored season bounds are used, and the year is always
-        ' the current one. A stay in another year is therefore priced against this year's
-        ' season. The string is built as day.month.year and parsed with the current culture's
-        ' date format.
-        Dim HSAnfang As Date = Convert.ToDateTime(ds.Tables("dsStamm").Rows(0).Item("HSAnfang").day & "." & ds.Tables("dsStamm").Rows(0).Item("HSAnfang").month & "." & Year(Today))
-        Dim HSEnde As Date = Convert.ToDateTime(ds.Tables("dsStamm").Rows(0).Item("HSEnde").day & "." & ds.Tables("dsStamm").Rows(0).Item("HSEnde").month & "." & Year(Today))
+        ' Only the day and month of the stored season bounds are used, and the year is that of
+        ' the arrival, so a stay is priced against the season of its own year. The string is
+        ' built as day.month.year and parsed with the current culture's date format.
+        Dim HSAnfang As Date = Convert.ToDateTime(ds.Tables("dsStamm").Rows(0).Item("HSAnfang").day & "." & ds.Tables("dsStamm").Rows(0).Item("HSAnfang").month & "." & Year(Anreisetag))
+        Dim HSEnde As Date = Convert.ToDateTime(ds.Tables("dsStamm").Rows(0).Item("HSEnde").day & "." & ds.Tables("dsStamm").Rows(0).Item("HSEnde").month & "." & Year(Anreisetag))
 
         ' Splits the nights into high-season days (AnzHaupttage) and low-season days
         ' (AnzNebentage). DateDiff(Day, a, b) is positive when b is later than a. The first
@@ -76,11 +75,11 @@ Module ModuleAllg
                 AnzNebentage = (HSAnfang).Subtract(Anreisetag).TotalDays
                 AnzHaupttage = AnzEnteltage - AnzNebentage
             End If
-            ' The stay starts before HSEnde and departs after it, so nights up to HSEnde are
-            ' high season and the rest are low. A stay from 29.8 to 2.9 gives 2 high and 2 low
-            ' days.
+            ' The stay starts before HSEnde and departs after it, so nights from the later of
+            ' arrival and HSAnfang up to HSEnde are high season and the rest are low. A stay from
+            ' 29.8 to 2.9 gives 2 high and 2 low days, one from 20.6 to 5.9 61 high and 16 low.
             If DateDiff(DateInterval.Day, Anreisetag, HSEnde) > 0 And DateDiff(DateInterval.Day, Abreisetag, HSEnde) < 0 Then
-                AnzHaupttage = (HSEnde).Subtract(Anreisetag).TotalDays
+                AnzHaupttage = (HSEnde).Subtract(If(Anreisetag < HSAnfang, HSAnfang, Anreisetag)).TotalDays
                 AnzNebentage = AnzEnteltage - AnzHaupttage
             End If
         End If

@@ -3,12 +3,12 @@ Imports System.Text.RegularExpressions
 
 Public Class AngebotTests
 
-    ''' <summary>Asks for 28.6. to 3.7. of this year in the second flat, 2 adults and 1 child with bed linen.</summary>
+    ''' <summary>Asks for 28.6. to 3.7. of next year in the second flat, 2 adults and 1 child with bed linen.</summary>
     Private Sub AskAcrossTheSeasonStart(ByVal a As Form_Anfrage)
         a.CB_Wohnung.SelectedIndex = 1
         ' The pickers carry a time of day, as they do for a user.
-        a.DTP_Anreisetag.Value = New Date(Today.Year, 6, 28, 18, 0, 0)
-        a.DTP_Abreisetag.Value = New Date(Today.Year, 7, 3, 18, 0, 0)
+        a.DTP_Anreisetag.Value = New Date(Today.Year + 1, 6, 28, 18, 0, 0)
+        a.DTP_Abreisetag.Value = New Date(Today.Year + 1, 7, 3, 18, 0, 0)
         a.TB_Erwachsene.Text = "2"
         a.TB_Kinder.Text = "1"
         a.CB_Bettzeug.Checked = True
@@ -35,8 +35,8 @@ Public Class AngebotTests
         Assert.Equal(1, Query("SELECT * FROM Gaeste WHERE Name = 'Kurz' AND Ort = 'Kiel'").Rows.Count)
         Dim offer As String = Document("Angebot", start)
         Assert.Contains("Eva KurzWeg 211111 Kiel", offer)
-        Assert.Contains("FeWo_2Anreise: 28.06." & Today.Year & "   Abreise: 03.07." & Today.Year & "Übernachtungen: 5   Personen: 3", offer)
-        ' 3 low-season nights at 2 × 15 + 8, 2 high-season ones at 2 × 20 + 10; Kurtaxe 5 × 5.
+        Assert.Contains("FeWo_2Anreise: 28.06." & Today.Year + 1 & "   Abreise: 03.07." & Today.Year + 1 & "Übernachtungen: 5   Personen: 3", offer)
+        ' Next year's season: 3 low-season nights at 2 × 15 + 8, 2 high-season ones at 2 × 20 + 10; Kurtaxe 5 × 5.
         Assert.Contains("Wohnung: 214,00 €Kurtaxe: 25,00 €Endreinigung: 40,00 €Bettwäsche: 30,00 €Gesamtpreis: 309,00 €", offer)
     End Sub
 

@@ -117,10 +117,13 @@ Public Class BuchungTests
     <Fact>
     Public Sub InvoiceAndConfirmationCarryTheBookingAndItsPrices()
         Dim folder As String = StartProgram()
-        Dim y As Integer = Today.Year
+        ' Next year's season, and a stay over the whole season of this year.
+        Dim y As Integer = Today.Year + 1
         Prices(folder, True)
         AddBooking(2, New Date(y, 6, 28), New Date(y, 7, 3))
+        AddBooking(2, New Date(y - 1, 6, 20), New Date(y - 1, 9, 5))
         Dim start As Date = Now
+        Dim wholeSeason As String = Nothing
         Expect(Sub(f)
                    Dim s = CType(f, Form_SelBuchung)
                    s.CB_Wohnung.SelectedIndex = 1
@@ -128,6 +131,10 @@ Public Class BuchungTests
                    ExpectMessage()
                    s.Btn_Rechnung.PerformClick()
                    Prices(folder, True, "Rechnung", "Reservierungsbestaetigung")
+                   s.Btn_Rechnung.PerformClick()
+                   wholeSeason = Document("Rechnung", start)
+                   s.DGV_Buchungen.ClearSelection()
+                   s.DGV_Buchungen.Rows(1).Selected = True
                    s.Btn_Rechnung.PerformClick()
                    s.Btn_BuchungBest.PerformClick()
                    s.Btn_Cancel.PerformClick()
@@ -141,6 +148,9 @@ Public Class BuchungTests
         Assert.Contains(stay, invoice)
         Assert.Contains(dates, invoice)
         Assert.Contains("Wohnung: 214,00 €Kurtaxe: 25,00 €Endreinigung: 40,00 €Bettwäsche: 30,00 €Gesamtpreis: 309,00 €", invoice)
+        ' 16 low-season nights at 2 × 15 + 8 and 61 high-season ones at 2 × 20 + 10; Kurtaxe 77 × 5.
+        Assert.Contains("Übernachtungen: 77   Personen: 3", wholeSeason)
+        Assert.Contains("Wohnung: 3658,00 €Kurtaxe: 385,00 €Endreinigung: 40,00 €Bettwäsche: 30,00 €Gesamtpreis: 4113,00 €", wholeSeason)
         Dim confirmation As String = Document("Reservierungsbestaetigung", start)
         Assert.Contains(stay, confirmation)
         Assert.Contains(dates, confirmation)
