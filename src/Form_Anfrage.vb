@@ -105,6 +105,8 @@ Public Class Form_Anfrage
             Dim cb As New OleDbCommandBuilder(da)
             bs.DataSource = dt
             DGV_Gaeste.DataSource = bs
+            ' Binding makes the columns anew, so the key is hidden again after a new guest.
+            DGV_Gaeste.Columns(0).Visible = False
             Dim sqlBookings As String = "SELECT COUNT (*) FROM Gaeste;"
             Dim count As Integer = CInt(New OleDbCommand(sqlBookings, conn).ExecuteScalar())
 
@@ -263,7 +265,8 @@ Public Class Form_Anfrage
 
         Try
             conn.Open()
-            ds.Clear()
+            ' Only this table: ds also holds the table that the list shows.
+            ds.Tables("Users").Clear()
 
             sql = "SELECT * FROM Gaeste;"
             da = New OleDbDataAdapter(sql, conn)

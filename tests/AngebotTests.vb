@@ -20,6 +20,7 @@ Public Class AngebotTests
     Public Sub OfferForANewGuestIsPricedPerPersonAcrossTheSeasonStart()
         Prices(StartProgram(), True, "Angebot")
         Dim start As Date = Now
+        Dim keyShown As Boolean = True
         Expect(Sub(f)
                    Dim a = CType(f, Form_Anfrage)
                    a.TB_NewName.Text = "Kurz"
@@ -28,11 +29,13 @@ Public Class AngebotTests
                    a.TB_NewPlz.Text = "11111"
                    a.TB_NewOrt.Text = "Kiel"
                    a.Btn_SaveAs.PerformClick()
+                   keyShown = a.DGV_Gaeste.Columns(0).Visible
                    AskAcrossTheSeasonStart(a)
                End Sub)
         Run(Sub() Forms.Form_start.Mnu_Angebot.PerformClick())
         Assert.True(AllAnswered())
         Assert.Equal(1, Query("SELECT * FROM Gaeste WHERE Name = 'Kurz' AND Ort = 'Kiel'").Rows.Count)
+        Assert.False(keyShown)
         Dim offer As String = Document("Angebot", start)
         Assert.Contains("Eva KurzWeg 211111 Kiel", offer)
         Assert.Contains("FeWo_2Anreise: 28.06." & Today.Year + 1 & "   Abreise: 03.07." & Today.Year + 1 & "Übernachtungen: 5   Personen: 3", offer)
@@ -66,6 +69,7 @@ Public Class AngebotTests
         Query("INSERT INTO FeWo1 (Name, Vorname, AnzErw, AnzKin, Anreisetag, Abreisetag, Bettzeug) VALUES ('Lang', 'Max', 2, 0, ?, ?, 0)", Today.AddDays(30), Today.AddDays(35))
         Dim start As Date = Now
         Dim adults As String = Nothing
+        Dim listed As Integer
         Expect(Sub(f)
                    Dim a = CType(f, Form_Anfrage)
                    ExpectMessage()
@@ -78,6 +82,7 @@ Public Class AngebotTests
                    a.TB_NewOrt.Text = "Kiel"
                    ExpectMessage()
                    a.Btn_SaveAs.PerformClick()
+                   listed = a.DGV_Gaeste.RowCount
                    a.TB_Kinder.Text = "0"
                    a.DTP_Anreisetag.Value = Today.AddDays(32)
                    a.DTP_Abreisetag.Value = Today.AddDays(34)
@@ -91,6 +96,8 @@ Public Class AngebotTests
         Run(Sub() Forms.Form_start.Mnu_Angebot.PerformClick())
         Assert.True(AllAnswered())
         Assert.Equal("Bitte Anzahl Erwachsene eingeben!", adults)
+        ' The list keeps its guest after the duplicate message.
+        Assert.Equal(1, listed)
         Assert.Equal({"Sie müssen zuerst die Angebotsvorlage laden!", "Der Gast ist bereits vorhanden!", "Die Buchung überschneidet sich mit Lang Max"}, Messages.Skip(2))
         Assert.Equal(1, Query("SELECT * FROM Gaeste").Rows.Count)
         Assert.Null(Document("Angebot", start))
