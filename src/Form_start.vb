@@ -530,6 +530,8 @@ Public Class Form_start
                 TB_FeWo_Next(j * 31 + i).BackColor = System.Drawing.Color.White
             Next
         Next
+        ' A free day shows no guest: the booked days get their tooltips again below.
+        ToolTip.RemoveAll()
         i = 0
         Try
             conn.Open()

@@ -34,6 +34,7 @@ Public Class StartTests
     <Fact>
     Public Sub CombosMoveTheThreeMonthsAcrossTheYearEnd()
         StartProgram()
+        AddBooking(1, New Date(2026, 1, 3), New Date(2026, 1, 6))
         ShowMonth(1, 2026)
         Run(Sub()
                 Dim start = Forms.Form_start
@@ -41,6 +42,13 @@ Public Class StartTests
                 Dim february() As Label = Field(start, "Lbl_Tag_Next")
                 Assert.True(february(27).Visible)
                 Assert.False(february(28).Visible)
+            End Sub)
+        ShowMonth(12, 2025)
+        Run(Sub()
+                ' The 4th of December is free: no guest of the 4th of January is left in its tooltip.
+                Dim start = Forms.Form_start
+                Dim december() As TextBox = Field(start, "TB_FeWo_Akt")
+                Assert.Equal("", start.ToolTip.GetToolTip(december(3)))
             End Sub)
     End Sub
 
