@@ -179,6 +179,7 @@ Public Class Form_Gaeste
         If checkAuswahl() > 0 Then Return
         If WarnDelete Then
             Dim Warnung As New Form_Warn("Soll der Gast " & TB_Vorname.Text & " " & TB_Name.Text & " gelöscht werden?", True)
+            Warnung.Text = "Gast löschen"
             Warnung.ShowDialog()
             If Warnung.Cancel Then Return
         End If

@@ -96,10 +96,14 @@ Public Class GaesteTests
         For Each name In {"Adam", "Berg", "Cron"}
             Query("INSERT INTO Gaeste (Name, Vorname, Strasse, Plz, Ort) VALUES (?, 'Eva', 'Hof 2', '54321', 'Ulm')", name)
         Next
+        Dim title As String = Nothing
         Expect(Sub(f)
                    Dim g = CType(f, Form_Gaeste)
                    g.DGV_Gaeste.CurrentCell = g.DGV_Gaeste.Rows(0).Cells(1)
-                   Expect(Sub(w) CType(w, Form_Warn).Btn_cancel.PerformClick())
+                   Expect(Sub(w)
+                              title = w.Text
+                              CType(w, Form_Warn).Btn_cancel.PerformClick()
+                          End Sub)
                    g.Btn_Delete.PerformClick()
                    Expect(Sub(w)
                               CType(w, Form_Warn).CB_repeat.Checked = True
@@ -112,6 +116,7 @@ Public Class GaesteTests
                End Sub)
         Run(Sub() Forms.Form_start.Mnu_Gaeste.PerformClick())
         WarnDelete = True
+        Assert.Equal("Gast löschen", title)
         Assert.Equal("Cron Eva Hof 2 54321 Ulm", Guests())
         Assert.Equal(2, Messages.Count)
         Assert.True(AllAnswered())
