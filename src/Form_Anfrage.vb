@@ -150,38 +150,45 @@ Public Class Form_Anfrage
         End If
     End Sub
     ''' <summary>
-    ''' In new-guest mode every field is checked and marked, and 0 is returned. In offer mode
-    ''' checking stops at the first failing field and returns 1. Errors appear through Form_start's
-    ''' ErrorProvider.
+    ''' In new-guest mode every field is checked and marked, and 1 is returned when any is marked.
+    ''' In offer mode checking stops at the first failing field and returns 1. Errors appear
+    ''' through Form_start's ErrorProvider.
     ''' </summary>
     Function checkEingabe(ByVal forNewGuest As Boolean, ByVal forNewAngebot As Boolean) As Integer
+        Dim Fehler As Integer = 0
+
         If forNewGuest Then
             If TB_NewName.Text.Trim = "" Then
                 Form_start.ErrorProvider.SetError(TB_NewName, "Bitte Namen eingeben!")
+                Fehler = 1
             Else
                 Form_start.ErrorProvider.SetError(TB_NewName, "")
             End If
             If TB_NewVorname.Text.Trim = "" Then
                 Form_start.ErrorProvider.SetError(TB_NewVorname, "Bitte Vornamen eingeben!")
+                Fehler = 1
             Else
                 Form_start.ErrorProvider.SetError(TB_NewVorname, "")
             End If
             If TB_NewStrasse.Text.Trim = "" Then
                 Form_start.ErrorProvider.SetError(TB_NewStrasse, "Bitte Strasse eingeben!")
+                Fehler = 1
             Else
                 Form_start.ErrorProvider.SetError(TB_NewStrasse, "")
             End If
             If TB_NewPlz.Text.Trim = "" Or Not IsNumeric(TB_NewPlz.Text) Then
                 Form_start.ErrorProvider.SetError(TB_NewPlz, "Bitte Postleitzahl eingeben!")
+                Fehler = 1
             Else
                 Form_start.ErrorProvider.SetError(TB_NewPlz, "")
             End If
             If TB_NewOrt.Text.Trim = "" Then
                 Form_start.ErrorProvider.SetError(TB_NewOrt, "Bitte Ort eingeben!")
+                Fehler = 1
             Else
                 Form_start.ErrorProvider.SetError(TB_NewOrt, "")
             End If
-            Return 0
+            Return Fehler
         ElseIf forNewAngebot Then
             If TB_Erwachsene.Text.Trim = "" Or Not IsNumeric(TB_Erwachsene.Text) Then
                 Form_start.ErrorProvider.SetError(TB_Erwachsene, "Bitte Anzahl Erwachsene eingeben!")

@@ -63,7 +63,7 @@ Public Class AngebotTests
     End Sub
 
     <Fact>
-    Public Sub MissingTemplateDuplicateGuestEmptyAdultsAndAClashAreRefused()
+    Public Sub MissingTemplateDuplicateOrInvalidGuestEmptyAdultsAndAClashAreRefused()
         Dim folder As String = StartProgram()
         Query("INSERT INTO Gaeste (Name, Vorname, Strasse, Plz, Ort) VALUES ('Kurz', 'Eva', 'Weg 2', '11111', 'Kiel')")
         Query("INSERT INTO FeWo1 (Name, Vorname, AnzErw, AnzKin, Anreisetag, Abreisetag, Bettzeug) VALUES ('Lang', 'Max', 2, 0, ?, ?, 0)", Today.AddDays(30), Today.AddDays(35))
@@ -83,6 +83,10 @@ Public Class AngebotTests
                    ExpectMessage()
                    a.Btn_SaveAs.PerformClick()
                    listed = a.DGV_Gaeste.RowCount
+                   ' A new guest with a postcode that is not a number is marked and not saved.
+                   a.TB_NewName.Text = "Lang"
+                   a.TB_NewPlz.Text = "1111a"
+                   a.Btn_SaveAs.PerformClick()
                    a.TB_Kinder.Text = "0"
                    a.DTP_Anreisetag.Value = Today.AddDays(32)
                    a.DTP_Abreisetag.Value = Today.AddDays(34)
