@@ -64,7 +64,7 @@ Public Class Form_FeWoNamen
             ' Rows are matched to apartments by position, so the table needs at least AnzWohnungen
             ' rows and AnzWohnungen must not exceed 10.
             For i As Integer = 0 To AnzWohnungen - 1
-                TB_Name(i).Text = ds.Tables("dsNamen").Rows(i)("Name")
+                TB_Name(i).Text = ds.Tables("dsNamen").Rows(i)("Name").ToString
 
                 ' An empty or null category shows as 1, the control's minimum; stored values must
                 ' lie within 1 to 3 or the control rejects them.

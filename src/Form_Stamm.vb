@@ -49,15 +49,15 @@ Public Class Form_Stamm
             da.Fill(ds, "Users")
             ds.Tables.Add(dt)
             da.Fill(dt)
-            ' A DBNull in these text columns, in PP or in the season dates raises
+            ' A DBNull in these columns shows as an empty box. A DBNull in PP raises
             ' InvalidCastException, which escapes the OleDbException handler. Finally still closes
             ' the connection.
-            TB_Name.Text = dt.Rows(0)("Name")
-            TB_Vorname.Text = dt.Rows(0)("Vorname")
-            TB_Strasse.Text = dt.Rows(0)("Strasse")
-            TB_Plz.Text = dt.Rows(0)("Plz")
-            TB_Ort.Text = dt.Rows(0)("Ort")
-            TB_AnzahlFeWo.Text = dt.Rows(0)("AnzFeWo")
+            TB_Name.Text = dt.Rows(0)("Name").ToString
+            TB_Vorname.Text = dt.Rows(0)("Vorname").ToString
+            TB_Strasse.Text = dt.Rows(0)("Strasse").ToString
+            TB_Plz.Text = dt.Rows(0)("Plz").ToString
+            TB_Ort.Text = dt.Rows(0)("Ort").ToString
+            TB_AnzahlFeWo.Text = dt.Rows(0)("AnzFeWo").ToString
             If dt.Rows(0)("PP") = True Then
                 RB_pP.Checked = True
                 RB_pW.Checked = False
@@ -88,8 +88,8 @@ Public Class Form_Stamm
             If Not String.IsNullOrEmpty(dt.Rows(0)("EndRein").ToString()) Then TB_Rein.Text = Format(dt.Rows(0)("EndRein"), "###0.00")
             If Not String.IsNullOrEmpty(dt.Rows(0)("PreisBettzeug").ToString()) Then TB_Bettzeug.Text = Format(dt.Rows(0)("PreisBettzeug"), "###0.00")
 
-            DTP_Beginn.Value = dt.Rows(0)("HSAnfang")
-            DTP_Ende.Value = dt.Rows(0)("HSEnde")
+            If Not IsDBNull(dt.Rows(0)("HSAnfang")) Then DTP_Beginn.Value = dt.Rows(0)("HSAnfang")
+            If Not IsDBNull(dt.Rows(0)("HSEnde")) Then DTP_Ende.Value = dt.Rows(0)("HSEnde")
 
         Catch ex As OleDbException
             MessageBox.Show(ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Warning)

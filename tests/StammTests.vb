@@ -53,6 +53,8 @@ Public Class StammTests
     <Fact>
     Public Sub EmptyNameTooManyFlatsBadPriceAndEarlySeasonEndAreRefusedWithMarks()
         StartProgram()
+        ' A database whose landlord row was never filled in.
+        Query("UPDATE Stammdaten SET Name = NULL, Vorname = NULL, AnzFeWo = NULL, HSAnfang = NULL, HSEnde = NULL")
         Dim marks As New List(Of String)
         Expect(Sub(f)
                    Dim stamm = CType(f, Form_Stamm)
@@ -78,14 +80,14 @@ Public Class StammTests
                End Sub)
         Run(Sub() Forms.Form_start.StammdatenToolStripMenuItem1.PerformClick())
         Assert.Equal({"Bitte Namen eingeben!", "Bitte Zahl zwischen 1 und 10 eingeben!", "gültiger Währungsbetrag eingeben!", "End-Datum muss größer als Beginn-Datum sein!"}, marks)
-        Assert.Equal("", Query("SELECT Name FROM Stammdaten").Rows(0)(0))
+        Assert.Equal(DBNull.Value, Query("SELECT Name FROM Stammdaten").Rows(0)(0))
         Assert.True(AllAnswered())
     End Sub
 
     <Fact>
     Public Sub FlatNamesAndCategoriesAreSavedAndNameTheCalendarRows()
         StartProgram()
-        Query("UPDATE FeWo_Namen SET Kategorie = 3 WHERE Nummer = 2")
+        Query("UPDATE FeWo_Namen SET Name = NULL, Kategorie = 3 WHERE Nummer = 2")
         Dim shown As Decimal
         Expect(Sub(f)
                    Dim names() As TextBox = Field(f, "TB_Name")
