@@ -57,6 +57,11 @@ Public Class classMyPrint
     Private m_DateYesNo As Boolean = False
     Private m_KommentarYesNo As Boolean
     Private m_HeaderYesNo As Boolean
+    ''' <summary>
+    ''' HeaderYesNo as the caller set it. Every job starts with it again, since the first page turns
+    ''' m_HeaderYesNo off.
+    ''' </summary>
+    Private m_HeaderJob As Boolean
     Private m_logo As Boolean = False
     Private m_footer As Boolean = False
     Private m_Jahr As Integer
@@ -335,6 +340,7 @@ Public Class classMyPrint
     Public Property HeaderYesNo() As String
         Set(ByVal value As String)
             m_HeaderYesNo = value
+            m_HeaderJob = value
         End Set
         Get
             Return m_HeaderYesNo
@@ -456,6 +462,7 @@ Public Class classMyPrint
     ''' </summary>
     Private Sub Doc_BeginPrint(sender As Object, e As Drawing.Printing.PrintEventArgs) Handles Doc.BeginPrint
         PageNumber = 0
+        m_HeaderYesNo = m_HeaderJob
         SetPositionen()
     End Sub
 
@@ -656,6 +663,9 @@ Public Class classMyPrint
                             OleDbDataAdapter1.Dispose()
                         Catch exc As OleDb.OleDbException
                             MessageBox.Show(exc.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            ' Without its data the job ends here.
+                            e.Cancel = True
+                            Exit Sub
                         Finally
                             conn.Close()
                         End Try
@@ -700,7 +710,7 @@ Public Class classMyPrint
                         End If
                         ' The header was already drawn for this page, so the header texts appear
                         ' only on the first page.
-                        HeaderYesNo = False
+                        m_HeaderYesNo = False
                     End If
 
                     While cntDs > 0
@@ -792,6 +802,9 @@ Public Class classMyPrint
                             Next
                         Catch exc As OleDb.OleDbException
                             MessageBox.Show(exc.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            ' Without its data the job ends here.
+                            e.Cancel = True
+                            Exit Sub
                         Finally
                             conn.Close()
                         End Try
@@ -826,7 +839,7 @@ Public Class classMyPrint
                             cntDs = 12
                         End If
 
-                        HeaderYesNo = False
+                        m_HeaderYesNo = False
                     End If
 
                     txt = String.Empty
@@ -901,6 +914,9 @@ Public Class classMyPrint
 
                         Catch exc As OleDb.OleDbException
                             MessageBox.Show(exc.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            ' Without its data the job ends here.
+                            e.Cancel = True
+                            Exit Sub
                         Finally
                             conn.Close()
                         End Try
@@ -1123,7 +1139,7 @@ Public Class classMyPrint
                             druckText = druckText & "; Bettwäsche"
                         End If
                         isInMonth = True
-                    ElseIf ds.Tables(sTable).Rows(i).Item("Abreisetag").month = Monat And ds.Tables(sTable).Rows(i).Item("Abreisetag").year = m_Jahr Then
+                    ElseIf ds.Tables(sTable).Rows(i).Item("Anreisetag") < DateSerial(m_Jahr, Monat, 1) And ds.Tables(sTable).Rows(i).Item("Abreisetag") >= DateSerial(m_Jahr, Monat, 1) Then
                         ' A booking that arrived in an earlier month starts at day 1 of this
                         ' month.
                         k = 1
@@ -1142,7 +1158,7 @@ Public Class classMyPrint
                     If ds.Tables(sTable).Rows(i).Item("Abreisetag").month = Monat And ds.Tables(sTable).Rows(i).Item("Abreisetag").year = m_Jahr Then
                         j = ds.Tables(sTable).Rows(i).Item("Abreisetag").day
                         isInMonth = True
-                    ElseIf ds.Tables(sTable).Rows(i).Item("Anreisetag").month = Monat And ds.Tables(sTable).Rows(i).Item("Anreisetag").year = m_Jahr Then
+                    ElseIf ds.Tables(sTable).Rows(i).Item("Anreisetag") <= DateSerial(m_Jahr, Monat, AnzTage) And ds.Tables(sTable).Rows(i).Item("Abreisetag") > DateSerial(m_Jahr, Monat, AnzTage) Then
                         ' A booking that leaves in a later month runs to the last day of this
                         ' month.
                         j = AnzTage
@@ -1182,13 +1198,14 @@ Public Class classMyPrint
                             ' stays on the bar. PName restarts at 1 for every month.
                             If txtwidth > (xPos(2) + j * Spaltenbreite) - (xPos(2) + (k - 1) * Spaltenbreite) Then
                                 druckText = PName & ")" & druckText
-                                cPrint.PrintLeft(druckText, Gr, m_Font_8n, New SolidBrush(Color.Black), xPos(5) - txtwidth, yStart - PName * cellheight)
+                                cPrint.PrintLeft(druckText, Gr, m_Font_8n, Brushes.Black, xPos(5) - txtwidth, yStart - PName * cellheight)
                                 druckText = PName & ")"
                                 PName = PName + 1
                             End If
-                            cPrint.PrintLeft(druckText, Gr, m_Font_8n, New SolidBrush(Color.Black), xPos(2) + ((l - 1) * Spaltenbreite), y - 1.3 * cellheight)
+                            cPrint.PrintLeft(druckText, Gr, m_Font_8n, Brushes.Black, xPos(2) + ((l - 1) * Spaltenbreite), y - 1.3 * cellheight)
                         End If
                     End If
+                    PenLines.Dispose()
 
                 Next
             End If
@@ -1354,9 +1371,9 @@ Public Class classMyPrint
             If ok Then
                 ' Centre of day column i for a column width of 5 mm. Example: day 1 is at 25 - 2.5
                 ' + 5 = 27.5, the middle of 25 to 30.
-                cPrint.PrintCenter(CStr(i), Gr, Me.m_Font_8n, New SolidBrush(Color.Black), xPos(2) - (5 / 2) + (i * Spaltenbreite), yStart + (1 / 2))
+                cPrint.PrintCenter(CStr(i), Gr, Me.m_Font_8n, Brushes.Black, xPos(2) - (5 / 2) + (i * Spaltenbreite), yStart + (1 / 2))
             Else
-                cPrint.PrintCenter(CStr(i), Gr, Me.m_Font_8n, New SolidBrush(Color.Red), xPos(2) - (5 / 2) + (i * Spaltenbreite), yStart + (1 / 2))
+                cPrint.PrintCenter(CStr(i), Gr, Me.m_Font_8n, Brushes.Red, xPos(2) - (5 / 2) + (i * Spaltenbreite), yStart + (1 / 2))
             End If
         Next
     End Sub

@@ -87,8 +87,11 @@ Public Class PrintTests
         Return found.Count
     End Function
 
-    ''' <summary>Previews the plan of 2025 and returns its pages.</summary>
-    Private Shared Function PreviewPages(halbjahr As Integer) As Bitmap()
+    ''' <summary>
+    ''' Previews the plan of 2025 and returns its pages; given a list, prints the previewed document
+    ''' again into it, as the preview's print button does.
+    ''' </summary>
+    Private Shared Function PreviewPages(halbjahr As Integer, Optional again As List(Of Bitmap) = Nothing) As Bitmap()
         Dim pages As New List(Of Bitmap)
         Expect(Sub(start)
                    CType(start, Form_PrintStart).CB_Preview.Checked = True
@@ -98,6 +101,12 @@ Public Class PrintTests
                               For Each page As PreviewPageInfo In Field(control, "page_infos")
                                   pages.Add(New Bitmap(page.Image))
                               Next
+                              If again IsNot Nothing Then
+                                  Dim printer As New PreviewPrintController
+                                  control.Document.PrintController = printer
+                                  control.Document.Print()
+                                  again.AddRange(printer.GetPreviewPageInfo.Select(Function(page) New Bitmap(page.Image)))
+                              End If
                               preview.Close()
                           End Sub)
                    CType(start, Form_PrintStart).Btn_ok.PerformClick()
@@ -135,6 +144,38 @@ Public Class PrintTests
         Assert.Equal(2, Bars(pages(0), 25))
         Assert.Equal(0, Bars(pages(0), 30))
         Assert.Empty(Messages.Skip(2))
+    End Sub
+
+    <Fact>
+    Public Sub AStayOverThreeMonthsFillsTheMiddleOne()
+        StartProgram()
+        AddBooking(1, New Date(2025, 3, 20), New Date(2025, 5, 5))
+        Dim pages As Bitmap() = PreviewPages(1)
+        ' A bar in March, April and May; only April's crosses the 15th.
+        Assert.Equal(3, Bars(pages(0)))
+        Assert.Equal(1, Bars(pages(0), 15))
+    End Sub
+
+    <Fact>
+    Public Sub APlanPrintedAgainKeepsItsHeader()
+        StartProgram()
+        Dim again As New List(Of Bitmap)
+        Dim first As Bitmap() = PreviewPages(1, again)
+        ' The same page, header included: the black in its top third is the header's and the day numbers'.
+        Dim ink = Function(page As Bitmap) Enumerable.Range(0, page.Height \ 3).Sum(Function(y) Enumerable.Range(0, page.Width).Count(Function(x) page.GetPixel(x, y).ToArgb = Color.Black.ToArgb))
+        Assert.NotEqual(0, ink(first(0)))
+        Assert.Equal(ink(first(0)), ink(again(0)))
+    End Sub
+
+    <Fact>
+    Public Sub AMissingFlatTableEndsThePlanWithItsMessage()
+        StartProgram()
+        Query("DROP TABLE FeWo2")
+        Expect(Sub(start) CType(start, Form_PrintStart).Btn_ok.PerformClick())
+        ExpectMessage()
+        Run(Sub() Forms.Form_start.Drucken("Belegungsplan", False, False, False, False, "Buchungen_Grafik", False, 2025, 0, False, True, "", False, False))
+        Assert.True(AllAnswered())
+        Assert.Contains("FeWo2", Assert.Single(Messages.Skip(2)))
     End Sub
 
 End Class
