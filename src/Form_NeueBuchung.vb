@@ -264,6 +264,7 @@ Public Class Form_NeueBuchung
 
         Catch ex As OleDbException
             MessageBox.Show(ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return 1
         Finally
             conn.Close()
         End Try
@@ -368,7 +369,7 @@ Public Class Form_NeueBuchung
             Form_start.ErrorProvider.SetError(TB_Erwachsene, "Bitte Zahl zwischen 0 und 10 eingeben")
         Else
             ' OrElse keeps CInt from running on text that is not numeric.
-            If Not (IsNumeric(TB_Erwachsene.Text)) OrElse CInt(TB_Erwachsene.Text) > 10 Then
+            If Not (IsNumeric(TB_Erwachsene.Text)) OrElse CInt(TB_Erwachsene.Text) > 10 OrElse CInt(TB_Erwachsene.Text) < 0 Then
                 Form_start.ErrorProvider.SetError(TB_Erwachsene, "Bitte Zahl zwischen 0 und 10 eingeben")
             Else
                 Form_start.ErrorProvider.SetError(TB_Erwachsene, "")
@@ -380,7 +381,7 @@ Public Class Form_NeueBuchung
         If TB_Kinder.Text.Trim = "" Then
             Form_start.ErrorProvider.SetError(TB_Kinder, "Bitte Zahl zwischen 0 und 10 eingeben")
         Else
-            If Not (IsNumeric(TB_Kinder.Text)) OrElse CInt(TB_Kinder.Text) > 10 Then
+            If Not (IsNumeric(TB_Kinder.Text)) OrElse CInt(TB_Kinder.Text) > 10 OrElse CInt(TB_Kinder.Text) < 0 Then
                 Form_start.ErrorProvider.SetError(TB_Kinder, "Bitte Zahl zwischen 0 und 10 eingeben")
             Else
                 Form_start.ErrorProvider.SetError(TB_Kinder, "")

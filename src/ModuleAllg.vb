@@ -38,7 +38,9 @@ Module ModuleAllg
         ' MSExcel (1) selects the second entry.
         m_appName = Choose(nComponent + 1, "Access.Application", "Excel.Application", "Outlook.Application", "PowerPoint.Application", "Word.Application")
         ' The application counts as installed when its ProgID key exists under HKEY_CLASSES_ROOT.
-        Return Registry.ClassesRoot.OpenSubKey(m_appName) IsNot Nothing
+        Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(m_appName)
+            Return key IsNot Nothing
+        End Using
     End Function
 
     ''' <summary>
