@@ -16,6 +16,7 @@ Friend Module UI
     ''' <summary>The texts of the message boxes answered, and of the dialogs that no test expected.</summary>
     Public ReadOnly Messages As New List(Of String)
     Private UiThread As Thread
+    Private Stopping As Boolean
     ''' <summary>The program's forms, as the program itself reaches them.</summary>
     Public ReadOnly Property Forms As Global.FeWoPlaner.My.MyProject.MyForms
         Get
@@ -52,11 +53,16 @@ Friend Module UI
         Ticker = New System.Windows.Forms.Timer With {.Interval = 100, .Enabled = True}
         ' Mono finalizes the dialogs left undisposed when the process ends, after the fonts of
         ' their owners, and then fails in the owners' layout: their finalizers are not needed.
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Seen.ForEach(AddressOf GC.SuppressFinalize)
+        ' The loop ends first: Mono aborted it inside X11 at times, and the process then hung.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                            Stopping = True
+                                                            If Thread.CurrentThread IsNot UiThread Then UiThread.Join(5000)
+                                                            Seen.ForEach(AddressOf GC.SuppressFinalize)
+                                                        End Sub
         Dim action As Action = Nothing
         Do
             If Work.TryTake(action, 20) Then action() Else Application.DoEvents()
-        Loop
+        Loop Until Stopping
     End Sub
 
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
