@@ -1198,11 +1198,11 @@ Public Class classMyPrint
                             ' stays on the bar. PName restarts at 1 for every month.
                             If txtwidth > (xPos(2) + j * Spaltenbreite) - (xPos(2) + (k - 1) * Spaltenbreite) Then
                                 druckText = PName & ")" & druckText
-                                cPrint.PrintLeft(druckText, Gr, m_Font_8n, Brushes.Black, xPos(5) - txtwidth, yStart - PName * cellheight)
+                                cPrint.PrintLeft(druckText, Gr, m_Font_8n, Br, xPos(5) - txtwidth, yStart - PName * cellheight)
                                 druckText = PName & ")"
                                 PName = PName + 1
                             End If
-                            cPrint.PrintLeft(druckText, Gr, m_Font_8n, Brushes.Black, xPos(2) + ((l - 1) * Spaltenbreite), y - 1.3 * cellheight)
+                            cPrint.PrintLeft(druckText, Gr, m_Font_8n, Br, xPos(2) + ((l - 1) * Spaltenbreite), y - 1.3 * cellheight)
                         End If
                     End If
                     PenLines.Dispose()
@@ -1371,7 +1371,7 @@ Public Class classMyPrint
             If ok Then
                 ' Centre of day column i for a column width of 5 mm. Example: day 1 is at 25 - 2.5
                 ' + 5 = 27.5, the middle of 25 to 30.
-                cPrint.PrintCenter(CStr(i), Gr, Me.m_Font_8n, Brushes.Black, xPos(2) - (5 / 2) + (i * Spaltenbreite), yStart + (1 / 2))
+                cPrint.PrintCenter(CStr(i), Gr, Me.m_Font_8n, Br, xPos(2) - (5 / 2) + (i * Spaltenbreite), yStart + (1 / 2))
             Else
                 cPrint.PrintCenter(CStr(i), Gr, Me.m_Font_8n, Brushes.Red, xPos(2) - (5 / 2) + (i * Spaltenbreite), yStart + (1 / 2))
             End If
