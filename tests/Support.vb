@@ -12,6 +12,8 @@ Friend Module UI
     Private ReadOnly Work As New BlockingCollection(Of Action)
     Private ReadOnly Answers As New Queue(Of Action(Of Form))
     Private ReadOnly Answered As New HashSet(Of Form)
+    ''' <summary>The ticks since the answer of a dialog that is still open returned.</summary>
+    Private ReadOnly LeftOpen As New Dictionary(Of Form, Integer)
     Private ReadOnly Seen As New List(Of Form)
     ''' <summary>The texts of the message boxes answered, and of the dialogs that no test expected.</summary>
     Public ReadOnly Messages As New List(Of String)
@@ -68,6 +70,17 @@ Friend Module UI
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
         Dim dialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
         Answered.RemoveWhere(Function(f) Not f.Visible)
+        For Each f As Form In LeftOpen.Keys.Where(Function(d) Not d.Visible).ToArray
+            LeftOpen.Remove(f)
+        Next
+        ' A dialog still open two seconds after its answer waits for nothing: it is noted and closed.
+        If dialog IsNot Nothing AndAlso LeftOpen.ContainsKey(dialog) Then
+            LeftOpen(dialog) += 1
+            If LeftOpen(dialog) = 20 Then
+                Messages.Add("offen: " & dialog.GetType.Name)
+                dialog.DialogResult = DialogResult.Cancel
+            End If
+        End If
         If dialog Is Nothing OrElse Answered.Contains(dialog) Then Return
         Answered.Add(dialog)
         Seen.Add(dialog)
@@ -77,7 +90,13 @@ Friend Module UI
         Else
             ' Answered after this tick, so that a dialog the answer opens gets its own tick.
             Dim answer As Action(Of Form) = Answers.Dequeue()
-            dialog.BeginInvoke(Sub() answer(dialog))
+            dialog.BeginInvoke(Sub()
+                                   Try
+                                       answer(dialog)
+                                   Finally
+                                       If dialog.Visible Then LeftOpen(dialog) = 0
+                                   End Try
+                               End Sub)
         End If
     End Sub
 
