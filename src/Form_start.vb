@@ -638,9 +638,9 @@ Public Class Form_start
             da1.Dispose()
 
             For i = 0 To AnzWohnungen - 1
-                Lbl_FeWo_Prev(i).Text = CStr(ds.Tables("dsNamen").Rows(i)(2))
-                Lbl_FeWo_Akt(i).Text = CStr(ds.Tables("dsNamen").Rows(i)(2))
-                Lbl_FeWo_Next(i).Text = CStr(ds.Tables("dsNamen").Rows(i)(2))
+                Lbl_FeWo_Prev(i).Text = ds.Tables("dsNamen").Rows(i)(2).ToString
+                Lbl_FeWo_Akt(i).Text = ds.Tables("dsNamen").Rows(i)(2).ToString
+                Lbl_FeWo_Next(i).Text = ds.Tables("dsNamen").Rows(i)(2).ToString
             Next
         Catch exc As Exception
             MessageBox.Show(exc.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

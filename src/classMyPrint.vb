@@ -672,25 +672,25 @@ Public Class classMyPrint
 
                         ' The owner's address comes from the first Stammdaten row, so that table
                         ' needs at least one row.
-                        druckText = ds.Tables("dsStamm").Rows(0).Item("Name")
+                        druckText = ds.Tables("dsStamm").Rows(0).Item("Name").ToString
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1), y1)
                         rowsize = cPrint.MeasureString(druckText, e.Graphics, m_Font_8n)
                         Dim cellwidth As Single = rowsize.Width
 
-                        druckText = ds.Tables("dsStamm").Rows(0).Item("Vorname")
+                        druckText = ds.Tables("dsStamm").Rows(0).Item("Vorname").ToString
                         ' MeasureString includes a small padding, which serves as the gap between
                         ' surname and first name.
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1) + cellwidth, y1)
                         ' pMonat serves here as the running y position of the address lines.
                         pMonat = y1 + RowHeight
-                        druckText = ds.Tables("dsStamm").Rows(0).Item("Strasse")
+                        druckText = ds.Tables("dsStamm").Rows(0).Item("Strasse").ToString
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1), pMonat)
                         pMonat = pMonat + RowHeight
-                        druckText = ds.Tables("dsStamm").Rows(0).Item("Plz")
+                        druckText = ds.Tables("dsStamm").Rows(0).Item("Plz").ToString
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1), pMonat)
                         rowsize = cPrint.MeasureString(druckText, e.Graphics, m_Font_8n)
                         cellwidth = rowsize.Width
-                        druckText = ds.Tables("dsStamm").Rows(0).Item("Ort")
+                        druckText = ds.Tables("dsStamm").Rows(0).Item("Ort").ToString
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1) + cellwidth, pMonat)
                         pMonat = pMonat + RowHeight
                         ' The first month grid starts 10 mm below the address.
@@ -798,7 +798,7 @@ Public Class classMyPrint
                             ' Needs at least AnzWohnungen rows in FeWo_Namen, otherwise Rows(i)
                             ' throws.
                             For i = 0 To (AnzWohnungen - 1)
-                                FeWoNamen(i) = ds.Tables("dsFeWoNamen").Rows(i).Item("Name")
+                                FeWoNamen(i) = ds.Tables("dsFeWoNamen").Rows(i).Item("Name").ToString
                             Next
                         Catch exc As OleDb.OleDbException
                             MessageBox.Show(exc.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -809,22 +809,22 @@ Public Class classMyPrint
                             conn.Close()
                         End Try
 
-                        druckText = ds.Tables("dsStamm").Rows(0).Item("Name")
+                        druckText = ds.Tables("dsStamm").Rows(0).Item("Name").ToString
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1), y1)
                         rowsize = cPrint.MeasureString(druckText, e.Graphics, m_Font_8n)
                         Dim cellwidth As Single = rowsize.Width
 
-                        druckText = ds.Tables("dsStamm").Rows(0).Item("Vorname")
+                        druckText = ds.Tables("dsStamm").Rows(0).Item("Vorname").ToString
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1) + cellwidth, y1)
                         pMonat = y1 + RowHeight
-                        druckText = ds.Tables("dsStamm").Rows(0).Item("Strasse")
+                        druckText = ds.Tables("dsStamm").Rows(0).Item("Strasse").ToString
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1), pMonat)
                         pMonat = pMonat + RowHeight
-                        druckText = ds.Tables("dsStamm").Rows(0).Item("Plz")
+                        druckText = ds.Tables("dsStamm").Rows(0).Item("Plz").ToString
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1), pMonat)
                         rowsize = cPrint.MeasureString(druckText, e.Graphics, m_Font_8n)
                         cellwidth = rowsize.Width
-                        druckText = ds.Tables("dsStamm").Rows(0).Item("Ort")
+                        druckText = ds.Tables("dsStamm").Rows(0).Item("Ort").ToString
                         cPrint.PrintLeft(druckText, e.Graphics, m_Font_8n, Br, xPos(1) + cellwidth, pMonat)
                         pMonat = pMonat + RowHeight
                         y1 = pMonat + 10
@@ -1339,7 +1339,7 @@ Public Class classMyPrint
         End If
 
         For i = 0 To (AnzWohnungen - 1)      'Wohnungsnamen vor das Gitter drucken
-            druckText = ds.Tables("dsFeWoNamen").Rows(i).Item("Name")
+            druckText = ds.Tables("dsFeWoNamen").Rows(i).Item("Name").ToString
             cPrint.PrintRight(druckText, Gr, Me.m_Font_8n, Br, 23, y)
             If Me.m_printNamen Then
                 y = y + 2 * cellheight

@@ -5,10 +5,12 @@ Imports System.Text.RegularExpressions
 Public Class PrintTests
 
     ''' <summary>
-    ''' Two flats with bookings in July, August and December 2025, one stay crossing the end of July.
+    ''' Two flats with bookings in July, August and December 2025, one stay crossing the end of July;
+    ''' the owner has no first name.
     ''' </summary>
     Private Shared Sub Seed()
         StartProgram()
+        Query("UPDATE Stammdaten SET Vorname = NULL")
         Query("UPDATE FeWo_Namen SET Name = 'Seeblick' WHERE Nummer = 1")
         Query("UPDATE FeWo_Namen SET Name = 'Waldrand' WHERE Nummer = 2")
         AddBooking(1, New Date(2025, 7, 10), New Date(2025, 7, 14), "Lang", "Max", 2, 0, False)
@@ -119,6 +121,7 @@ Public Class PrintTests
     <Fact>
     Public Sub HalfYearsPrintTheirSixMonthsOnOnePage()
         Seed()
+        Query("UPDATE FeWo_Namen SET Name = NULL WHERE Nummer = 2")
         ' Five bars: two in July, two in August (one stay crossing the month end), one in December.
         Assert.Equal({0, 5}, PreviewPages(0).Select(Function(p) Bars(p)))
         Assert.Equal({0}, PreviewPages(1).Select(Function(p) Bars(p)))

@@ -86,8 +86,11 @@ Public Class StammTests
 
     <Fact>
     Public Sub FlatNamesAndCategoriesAreSavedAndNameTheCalendarRows()
-        StartProgram()
+        Dim folder As String = StartProgram()
         Query("UPDATE FeWo_Namen SET Name = NULL, Kategorie = 3 WHERE Nummer = 2")
+        ' A start on the empty name says nothing but its licence message.
+        StartProgram(folder)
+        Assert.Single(Messages)
         Dim shown As Decimal
         Expect(Sub(f)
                    Dim names() As TextBox = Field(f, "TB_Name")
