@@ -306,7 +306,7 @@ Public Class Form_Anfrage
         Dim Kurtaxe As Single
         Dim Bettzeug As Single
         Dim PreisGesamt As Single
-        Dim AnzEnteltage As Long
+        Dim AnzEntgelttage As Long
         Dim da As New OleDbDataAdapter
 
         If File.Exists(appData & "\Angebot.dotx") = False Then
@@ -319,7 +319,7 @@ Public Class Form_Anfrage
         If CheckBooking(TB_NewName.Text, TB_NewVorname.Text, TB_NewStrasse.Text, TB_NewPlz.Text, TB_NewOrt.Text) > 0 Then Return
 
         'Tage  errechnen
-        AnzEnteltage = (DTP_Abreisetag.Value).Subtract(DTP_Anreisetag.Value).TotalDays
+        AnzEntgelttage = (DTP_Abreisetag.Value).Subtract(DTP_Anreisetag.Value).TotalDays
 
         Dim appWord As Object
 
@@ -378,12 +378,12 @@ Public Class Form_Anfrage
                 appWord.ActiveDocument.Bookmarks("Wohnung").Range.Text = CB_Wohnung.Text
             End If
             If appWord.ActiveDocument.Bookmarks.Exists("Tage") = True Then
-                appWord.ActiveDocument.Bookmarks("Tage").Range.Text = AnzEnteltage
+                appWord.ActiveDocument.Bookmarks("Tage").Range.Text = AnzEntgelttage
             End If
 
             ' Only the pickers' dates are passed: with their time of day, an arrival at 18:00
             ' three days before HSAnfang counted 2 low-season days instead of 3.
-            PreiseBerechnen(ds, Kategorie, DTP_Anreisetag.Value.Date, DTP_Abreisetag.Value.Date, AnzEnteltage, CInt(TB_Erwachsene.Text), CInt(TB_Kinder.Text), CB_Bettzeug.Checked,
+            PreiseBerechnen(ds, Kategorie, DTP_Anreisetag.Value.Date, DTP_Abreisetag.Value.Date, AnzEntgelttage, CInt(TB_Erwachsene.Text), CInt(TB_Kinder.Text), CB_Bettzeug.Checked,
                             Preis, Kurtaxe, Bettzeug, PreisGesamt)
             If appWord.ActiveDocument.Bookmarks.Exists("PreisWohnung") = True Then
                 appWord.ActiveDocument.Bookmarks("PreisWohnung").Range.Text = Format((Preis), "0.00") & " €"

@@ -56,7 +56,7 @@ Public Class Form_FeWoNamen
         Call setControls()
     End Sub
     Sub setControls()
-        Dim da As New OleDb.OleDbDataAdapter(Cmd)
+        Dim da As New OleDb.OleDbDataAdapter(cmd)
         Try
             conn.Open()
             ds.Clear()
@@ -103,7 +103,7 @@ Public Class Form_FeWoNamen
         Try
             conn.Open()
             da = New OleDb.OleDbDataAdapter(sql, conn)
-            Dim cmd As New OleDb.OleDbCommandBuilder(da)
+            Dim cb As New OleDb.OleDbCommandBuilder(da)
             da.Fill(ds, "Users")
 
             With ds.Tables("dsNamen")

@@ -175,12 +175,12 @@ Public Class Form_SelBuchung
         If checkAuswahl() > 0 Then Return
 
         Dim row As DataRowView = DGV_Buchungen.SelectedRows(0).DataBoundItem
-        Dim AnzEnteltage As Long = CDate(row("Abreisetag")).Subtract(CDate(row("Anreisetag"))).TotalDays
+        Dim AnzEntgelttage As Long = CDate(row("Abreisetag")).Subtract(CDate(row("Anreisetag"))).TotalDays
         Dim Felder As New Dictionary(Of String, String) From {
             {"Name", row("Name")}, {"Vorname", row("Vorname")}, {"Strasse", row("Strasse")}, {"Plz", row("Plz")},
             {"Ort", row("Ort")}, {"Datum", Today.ToString("dd.MM.yyyy")},
             {"Anreisetag", CDate(row("Anreisetag")).ToShortDateString}, {"Abreisetag", CDate(row("Abreisetag")).ToShortDateString},
-            {"Personen", row("AnzErw") + row("AnzKin")}, {"Wohnung", CB_Wohnung.Text}, {"Tage", AnzEnteltage}}
+            {"Personen", row("AnzErw") + row("AnzKin")}, {"Wohnung", CB_Wohnung.Text}, {"Tage", AnzEntgelttage}}
 
         Try
             conn.Open()
@@ -194,7 +194,7 @@ Public Class Form_SelBuchung
 
         Try
             If Vorlage = "Rechnung" Then
-                PreiseBerechnen(dsStamm, SaveKategorien(CB_Wohnung.SelectedIndex), CDate(row("Anreisetag")).Date, CDate(row("Abreisetag")).Date, AnzEnteltage,
+                PreiseBerechnen(dsStamm, SaveKategorien(CB_Wohnung.SelectedIndex), CDate(row("Anreisetag")).Date, CDate(row("Abreisetag")).Date, AnzEntgelttage,
                                 row("AnzErw"), row("AnzKin"), row("Bettzeug"), Preis, Kurtaxe, Bettzeug, PreisGesamt)
                 Felder.Add("PreisWohnung", Format(Preis, "0.00") & " €")
                 Felder.Add("Kurtaxe", Format(Kurtaxe, "0.00") & " €")

@@ -112,50 +112,50 @@ Public Class Form_Stamm
             ' InvalidOperationException, which the OleDbException handler does not catch.
             Dim cb As OleDbCommandBuilder = New OleDbCommandBuilder(da)
             da.Fill(ds, "Users")
-            Dim it As DataTable = ds.Tables("Users")
+            Dim dt As DataTable = ds.Tables("Users")
 
-            it.Rows(0)("Name") = TB_Name.Text
-            it.Rows(0)("Vorname") = TB_Vorname.Text
-            it.Rows(0)("Strasse") = TB_Strasse.Text
-            it.Rows(0)("Plz") = TB_Plz.Text
-            it.Rows(0)("Ort") = TB_Ort.Text
+            dt.Rows(0)("Name") = TB_Name.Text
+            dt.Rows(0)("Vorname") = TB_Vorname.Text
+            dt.Rows(0)("Strasse") = TB_Strasse.Text
+            dt.Rows(0)("Plz") = TB_Plz.Text
+            dt.Rows(0)("Ort") = TB_Ort.Text
             ' And evaluates both sides, so CInt runs even when Demo is off; checkEingabe has
             ' already ensured the text is numeric. With Demo set and more than 2 entered, 2 is
             ' stored and the save goes on.
             If Demo And CInt(TB_AnzahlFeWo.Text) > 2 Then
                 MsgBox("Die Demo-Version unterstützt nur max. 2 Ferienwohnungen!", MsgBoxStyle.Exclamation, "FeWo-Planer")
-                it.Rows(0)("AnzFeWo") = 2
+                dt.Rows(0)("AnzFeWo") = 2
             Else
-                it.Rows(0)("AnzFeWo") = TB_AnzahlFeWo.Text
+                dt.Rows(0)("AnzFeWo") = TB_AnzahlFeWo.Text
             End If
             ' Read back from the row, so AnzWohnungen reflects the cap of 2.
-            AnzWohnungen = it.Rows(0)("AnzFeWo")
+            AnzWohnungen = dt.Rows(0)("AnzFeWo")
             If RB_pP.Checked = True Then
-                it.Rows(0)("PP") = True
+                dt.Rows(0)("PP") = True
             Else
-                it.Rows(0)("PP") = False
+                dt.Rows(0)("PP") = False
             End If
 
-            it.Rows(0)("PreisHE1") = TB_PEH1.Text
-            it.Rows(0)("PreisHE2") = TB_PEH2.Text
-            it.Rows(0)("PreisHE3") = TB_PEH3.Text
-            it.Rows(0)("PreisNE1") = TB_PEN1.Text
-            it.Rows(0)("PreisNE2") = TB_PEN2.Text
-            it.Rows(0)("PreisNE3") = TB_PEN3.Text
+            dt.Rows(0)("PreisHE1") = TB_PEH1.Text
+            dt.Rows(0)("PreisHE2") = TB_PEH2.Text
+            dt.Rows(0)("PreisHE3") = TB_PEH3.Text
+            dt.Rows(0)("PreisNE1") = TB_PEN1.Text
+            dt.Rows(0)("PreisNE2") = TB_PEN2.Text
+            dt.Rows(0)("PreisNE3") = TB_PEN3.Text
 
-            it.Rows(0)("PreisHK1") = TB_PKH1.Text
-            it.Rows(0)("PreisHK2") = TB_PKH2.Text
-            it.Rows(0)("PreisHK3") = TB_PKH3.Text
-            it.Rows(0)("PreisNK1") = TB_PKN1.Text
-            it.Rows(0)("PreisNK2") = TB_PKN2.Text
-            it.Rows(0)("PreisNK3") = TB_PKN3.Text
+            dt.Rows(0)("PreisHK1") = TB_PKH1.Text
+            dt.Rows(0)("PreisHK2") = TB_PKH2.Text
+            dt.Rows(0)("PreisHK3") = TB_PKH3.Text
+            dt.Rows(0)("PreisNK1") = TB_PKN1.Text
+            dt.Rows(0)("PreisNK2") = TB_PKN2.Text
+            dt.Rows(0)("PreisNK3") = TB_PKN3.Text
 
-            it.Rows(0)("KurE") = TB_KurE.Text
-            it.Rows(0)("KurK") = TB_KurK.Text
-            it.Rows(0)("EndRein") = TB_Rein.Text
-            it.Rows(0)("PreisBettzeug") = TB_Bettzeug.Text
-            it.Rows(0)("HSAnfang") = DTP_Beginn.Value
-            it.Rows(0)("HSEnde") = DTP_Ende.Value
+            dt.Rows(0)("KurE") = TB_KurE.Text
+            dt.Rows(0)("KurK") = TB_KurK.Text
+            dt.Rows(0)("EndRein") = TB_Rein.Text
+            dt.Rows(0)("PreisBettzeug") = TB_Bettzeug.Text
+            dt.Rows(0)("HSAnfang") = DTP_Beginn.Value
+            dt.Rows(0)("HSEnde") = DTP_Ende.Value
 
             da.Update(ds, "Users")
             ' These run only after da.Update succeeded; an OleDbException jumps past them.

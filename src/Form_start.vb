@@ -506,7 +506,7 @@ Public Class Form_start
 
     Public Sub markBuchungen()
         Dim sql As String
-        Dim daum As DateTime
+        Dim Stichtag As DateTime
         Dim DsX As New System.Data.DataTable
         AnzBuchungen = 0
         Dim ToolTipString As String
@@ -521,8 +521,8 @@ Public Class Form_start
         Dim tag As Integer
         Dim farbe As Color
         Dim color_alt As Color
-        daum = "01." & aktmonth & "." & aktyear
-        daum = DateAdd("d", -60, daum)
+        Stichtag = "01." & aktmonth & "." & aktyear
+        Stichtag = DateAdd("d", -60, Stichtag)
         For j = 0 To Max_AnzWohnungen - 1
             For i = 0 To 30
                 TB_FeWo_Prev(j * 31 + i).BackColor = System.Drawing.Color.White
@@ -542,7 +542,7 @@ Public Class Form_start
 
                 sql = sql & " ORDER BY Anreisetag"
                 Dim mySel As New OleDb.OleDbCommand(sql, conn)
-                mySel.Parameters.Add("Abreisetag", OleDb.OleDbType.Date).Value = daum
+                mySel.Parameters.Add("Abreisetag", OleDb.OleDbType.Date).Value = Stichtag
                 Dim da As New OleDb.OleDbDataAdapter(mySel)
                 Dim b As New OleDb.OleDbCommandBuilder(da)
                 ' Alle Spalten der gewünschten Zeilen in das DataSet laden und als Tabelle einsetzen
@@ -668,7 +668,7 @@ Public Class Form_start
         Dim tage_next As Integer
         Dim i, j As Integer
         Dim tag As DateTime
-        Dim Feiertag As Boolean
+        Dim Werktag As Boolean
         Dim Fts(13) As DateTime
 
         If aktmonth > 1 Then
@@ -817,18 +817,18 @@ Public Class Form_start
             Else
                 tag = i & "." & 12 & "." & aktyear - 1
             End If
-            Feiertag = True
+            Werktag = True
             For j = 0 To Fts.Length - 1
                 If tag = Fts(j) Then
-                    Feiertag = False
+                    Werktag = False
                     Exit For
                 End If
             Next
 
             If tag.DayOfWeek() = DayOfWeek.Saturday Or tag.DayOfWeek() = DayOfWeek.Sunday Then
-                Feiertag = False
+                Werktag = False
             End If
-            If Feiertag = False Then
+            If Werktag = False Then
                 Lbl_Tag_Prev(i - 1).ForeColor = System.Drawing.Color.Red
             Else
                 Lbl_Tag_Prev(i - 1).ForeColor = System.Drawing.Color.Black
@@ -854,18 +854,18 @@ Public Class Form_start
 
         For i = 1 To tage_akt
             tag = i & "." & aktmonth & "." & aktyear
-            Feiertag = True
+            Werktag = True
             For j = 0 To Fts.Length - 1
                 If tag = Fts(j) Then
-                    Feiertag = False
+                    Werktag = False
                     Exit For
                 End If
             Next
 
             If tag.DayOfWeek() = DayOfWeek.Saturday Or tag.DayOfWeek() = DayOfWeek.Sunday Then
-                Feiertag = False
+                Werktag = False
             End If
-            If Feiertag = False Then
+            If Werktag = False Then
                 Lbl_Tag_Akt(i - 1).ForeColor = System.Drawing.Color.Red
             Else
                 Lbl_Tag_Akt(i - 1).ForeColor = System.Drawing.Color.Black
@@ -915,18 +915,18 @@ Public Class Form_start
             Else
                 tag = i & "." & 1 & "." & aktyear + 1
             End If
-            Feiertag = True
+            Werktag = True
             For j = 0 To Fts.Length - 1
                 If tag = Fts(j) Then
-                    Feiertag = False
+                    Werktag = False
                     Exit For
                 End If
             Next
 
             If tag.DayOfWeek() = DayOfWeek.Saturday Or tag.DayOfWeek() = DayOfWeek.Sunday Then
-                Feiertag = False
+                Werktag = False
             End If
-            If Feiertag = False Then
+            If Werktag = False Then
                 Lbl_Tag_Next(i - 1).ForeColor = System.Drawing.Color.Red
             Else
                 Lbl_Tag_Next(i - 1).ForeColor = System.Drawing.Color.Black
@@ -1113,7 +1113,7 @@ Public Class Form_start
 
     End Sub
 
-    Private Sub BendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_beenden.Click
+    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_beenden.Click
         Me.Close()
     End Sub
 

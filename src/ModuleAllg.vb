@@ -48,7 +48,7 @@ Module ModuleAllg
     ''' (Form_Anfrage) and the invoice (Form_SelBuchung) show them. The dates are whole days.
     ''' </summary>
     Public Sub PreiseBerechnen(ByVal ds As DataSet, ByVal Kategorie As Byte, ByVal Anreisetag As Date, ByVal Abreisetag As Date,
-                               ByVal AnzEnteltage As Long, ByVal Erwachsene As Integer, ByVal Kinder As Integer, ByVal mitBettzeug As Boolean,
+                               ByVal AnzEntgelttage As Long, ByVal Erwachsene As Integer, ByVal Kinder As Integer, ByVal mitBettzeug As Boolean,
                                ByRef Preis As Single, ByRef Kurtaxe As Single, ByRef Bettzeug As Single, ByRef PreisGesamt As Single)
         Dim AnzHaupttage As Long
         Dim AnzNebentage As Long
@@ -65,24 +65,24 @@ Module ModuleAllg
         ' stay that ends on or before HSAnfang, or starts on or after HSEnde, so every night
         ' is low season.
         If DateDiff(DateInterval.Day, Anreisetag, HSAnfang) <= 0 And DateDiff(DateInterval.Day, Abreisetag, HSEnde) >= 0 Then
-            AnzHaupttage = AnzEnteltage
+            AnzHaupttage = AnzEntgelttage
         ElseIf DateDiff(DateInterval.Day, Anreisetag, HSAnfang) > 0 And DateDiff(DateInterval.Day, Abreisetag, HSAnfang) >= 0 Or _
         DateDiff(DateInterval.Day, Anreisetag, HSEnde) <= 0 And DateDiff(DateInterval.Day, Abreisetag, HSEnde) < 0 Then
-            AnzNebentage = AnzEnteltage
+            AnzNebentage = AnzEntgelttage
         Else
             ' The stay starts before the season and departs before HSEnde, so nights before
             ' HSAnfang are low season and the rest are high. With the season 1.7 to 31.8 and a
             ' stay from 28.6 to 3.7 (dates at midnight), that gives 3 low and 2 high days.
             If DateDiff(DateInterval.Day, Anreisetag, HSAnfang) > 0 And DateDiff(DateInterval.Day, Abreisetag, HSEnde) > 0 Then
                 AnzNebentage = (HSAnfang).Subtract(Anreisetag).TotalDays
-                AnzHaupttage = AnzEnteltage - AnzNebentage
+                AnzHaupttage = AnzEntgelttage - AnzNebentage
             End If
             ' The stay starts before HSEnde and departs after it, so nights from the later of
             ' arrival and HSAnfang up to HSEnde are high season and the rest are low. A stay from
             ' 29.8 to 2.9 gives 2 high and 2 low days, one from 20.6 to 5.9 61 high and 16 low.
             If DateDiff(DateInterval.Day, Anreisetag, HSEnde) > 0 And DateDiff(DateInterval.Day, Abreisetag, HSEnde) < 0 Then
                 AnzHaupttage = (HSEnde).Subtract(If(Anreisetag < HSAnfang, HSAnfang, Anreisetag)).TotalDays
-                AnzNebentage = AnzEnteltage - AnzHaupttage
+                AnzNebentage = AnzEntgelttage - AnzHaupttage
             End If
         End If
 
@@ -100,7 +100,7 @@ Module ModuleAllg
         End If
         ' Kurtaxe counts all nights regardless of season. For 5 nights, KurE 2, KurK 1, 2
         ' adults and 1 child: 20 + 5 = 25.
-        Kurtaxe = (AnzEnteltage * ds.Tables("dsStamm").Rows(0).Item("KurE") * Erwachsene) + (AnzEnteltage * ds.Tables("dsStamm").Rows(0).Item("KurK") * Kinder)
+        Kurtaxe = (AnzEntgelttage * ds.Tables("dsStamm").Rows(0).Item("KurE") * Erwachsene) + (AnzEntgelttage * ds.Tables("dsStamm").Rows(0).Item("KurK") * Kinder)
 
         If mitBettzeug = True Then
             ' Bed linen is charged once per person for the whole stay, not per night.
