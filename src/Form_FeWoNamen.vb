@@ -35,7 +35,7 @@ Public Class Form_FeWoNamen
             Lbl_Name(i).Size = New Size(20, 13)
             ' Three pixels lower than the text box so the number lines up with its text.
             Lbl_Name(i).Location = New Point(37, 96 + i * 28)
-            Lbl_Name(i).TextAlign = 2
+            Lbl_Name(i).TextAlign = ContentAlignment.TopCenter
             Lbl_Name(i).Font = New Font(Lbl_Name(i).Font.FontFamily, 8, FontStyle.Regular)
             Lbl_Name(i).Text = i + 1
             Lbl_Name(i).Visible = True

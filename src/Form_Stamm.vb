@@ -289,7 +289,7 @@ Public Class Form_Stamm
         If Not IsNumeric(TB_AnzahlFeWo.Text) Then
             Form_start.ErrorProvider.SetError(TB_AnzahlFeWo, "Bitte Zahl zwischen 1 und 10 eingeben!")
             Return 1
-        ElseIf CInt(TB_AnzahlFeWo.Text) > 10 Or CInt(TB_AnzahlFeWo.Text) < 1 Then
+        ElseIf CInt(TB_AnzahlFeWo.Text) > Max_AnzWohnungen Or CInt(TB_AnzahlFeWo.Text) < 1 Then
             Form_start.ErrorProvider.SetError(TB_AnzahlFeWo, "Bitte Zahl zwischen 1 und 10 eingeben!")
             Return 1
         Else
@@ -474,7 +474,7 @@ Public Class Form_Stamm
     Private Sub TB_AnzahlFeWo_Leave(sender As Object, e As EventArgs) Handles TB_AnzahlFeWo.Leave
         If Not IsNumeric(TB_AnzahlFeWo.Text) Then
             Form_start.ErrorProvider.SetError(TB_AnzahlFeWo, "Bitte Zahl zwischen 1 und 10 eingeben!")
-        ElseIf CInt(TB_AnzahlFeWo.Text) > 10 Or CInt(TB_AnzahlFeWo.Text) < 1 Then
+        ElseIf CInt(TB_AnzahlFeWo.Text) > Max_AnzWohnungen Or CInt(TB_AnzahlFeWo.Text) < 1 Then
             Form_start.ErrorProvider.SetError(TB_AnzahlFeWo, "Bitte Zahl zwischen 1 und 10 eingeben!")
         Else
             Form_start.ErrorProvider.SetError(TB_AnzahlFeWo, "")

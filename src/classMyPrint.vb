@@ -1369,11 +1369,11 @@ Public Class classMyPrint
             ' Weekends and listed holidays get red day numbers.
             If F.DayOfWeek = DayOfWeek.Saturday Or F.DayOfWeek = DayOfWeek.Sunday Then ok = False
             If ok Then
-                ' Centre of day column i for a column width of 5 mm. Example: day 1 is at 25 - 2.5
-                ' + 5 = 27.5, the middle of 25 to 30.
-                cPrint.PrintCenter(CStr(i), Gr, Me.m_Font_8n, Br, xPos(2) - (5 / 2) + (i * Spaltenbreite), yStart + (1 / 2))
+                ' Centre of day column i. Example: with 5 mm columns, day 1 is at 25 - 2.5 + 5
+                ' = 27.5, the middle of 25 to 30.
+                cPrint.PrintCenter(CStr(i), Gr, Me.m_Font_8n, Br, xPos(2) - (Spaltenbreite / 2) + (i * Spaltenbreite), yStart + (1 / 2))
             Else
-                cPrint.PrintCenter(CStr(i), Gr, Me.m_Font_8n, Brushes.Red, xPos(2) - (5 / 2) + (i * Spaltenbreite), yStart + (1 / 2))
+                cPrint.PrintCenter(CStr(i), Gr, Me.m_Font_8n, Brushes.Red, xPos(2) - (Spaltenbreite / 2) + (i * Spaltenbreite), yStart + (1 / 2))
             End If
         Next
     End Sub
