@@ -107,8 +107,6 @@ Public Class Form_Anfrage
             DGV_Gaeste.DataSource = bs
             ' Binding makes the columns anew, so the key is hidden again after a new guest.
             DGV_Gaeste.Columns(0).Visible = False
-            Dim sqlBookings As String = "SELECT COUNT (*) FROM Gaeste;"
-            Dim count As Integer = CInt(New OleDbCommand(sqlBookings, conn).ExecuteScalar())
 
         Catch ex As OleDbException
             MessageBox.Show(ex.Message, "Fehler",
@@ -243,7 +241,6 @@ Public Class Form_Anfrage
 
                 Dim cb As New OleDbCommandBuilder(da)
                 da.Fill(ds, "Users")
-                Dim dt As DataTable = ds.Tables("Users")
                 Dim row As DataRow = ds.Tables("Users").NewRow()
                 row("Vorname") = TB_NewVorname.Text
                 row("Name") = TB_NewName.Text
@@ -300,7 +297,6 @@ Public Class Form_Anfrage
 
     Private Sub Btn_Print_Click(sender As Object, e As EventArgs) Handles Btn_Print.Click
 
-        Dim fd As New SaveFileDialog
         Dim Query As String
         Dim Preis As Single
         Dim Kurtaxe As Single
@@ -404,9 +400,6 @@ Public Class Form_Anfrage
             If appWord.ActiveDocument.Bookmarks.Exists("Preis") = True Then
                 appWord.ActiveDocument.Bookmarks("Preis").Range.Text = Format(PreisGesamt, "0.00") & " €"
             End If
-
-            fd.Filter = "FeWoPlaner (*.docx)|*.docx| Alle Dateien (*.*)|*.*"
-            fd.Title = "Speicherort auswählen"
 
         Catch ex As Exception
             MessageBox.Show(ex.ToString)

@@ -119,10 +119,6 @@ Public Class Form_NeueBuchung
             ' Binding makes the columns anew, so the key is hidden again when Form_Gaeste reloads.
             DGV_Gaeste.Columns(0).Visible = False
 
-            Dim Sql = "SELECT COUNT (*) FROM Gaeste;"
-            Dim Cmd = New OleDbCommand(Sql, conn)
-            Dim Count As Integer = Cmd.ExecuteScalar
-
         Catch ex As OleDbException
             MessageBox.Show(ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally
@@ -162,9 +158,6 @@ Public Class Form_NeueBuchung
     End Sub
 
     Private Function SaveBooking(ByVal strName As String, strVorname As String, strStrasse As String, strPlz As String, strOrt As String)
-        Dim BS As New BindingSource
-        Dim DT As New DataTable
-
         Dim Sql As String
         Dim FeWoTbl As String = ""
 

@@ -620,9 +620,8 @@ Public Class Form_start
     Public Sub setFeWoNamen()
 
         Dim ds As New DataSet
-        Dim da As New OleDb.OleDbDataAdapter
         Dim conNamen As New OleDb.OleDbConnection
-        Dim connStr As String
+        Dim sqlString As String
         Dim i As Integer
         Me.StartPosition = FormStartPosition.CenterScreen
         Me.Location = New Point((My.Computer.Screen.WorkingArea.Width - Me.Width) / 2, (My.Computer.Screen.WorkingArea.Height - Me.Height) / 2)
@@ -632,8 +631,8 @@ Public Class Form_start
             If conn.State = ConnectionState.Closed Then
                 conn.Open()
             End If
-            connStr = "SELECT * FROM FeWo_Namen"
-            Dim da1 As New OleDb.OleDbDataAdapter(connStr, conNamen)
+            sqlString = "SELECT * FROM FeWo_Namen"
+            Dim da1 As New OleDb.OleDbDataAdapter(sqlString, conNamen)
             da1.Fill(ds, "dsNamen")
             da1.Dispose()
 
@@ -937,7 +936,6 @@ Public Class Form_start
     End Sub
 
     Public Function Drucken(ByVal HeaderText As String, ByVal DatumYesNo As Boolean, ByVal LogoYesNo As Boolean, ByVal KommentarYesNo As Boolean, ByVal FusszeileYesNo As Boolean, ByVal DokumentName As String, ByVal printNamenYesNo As Boolean, ByVal Jahr As Integer, ByVal Halbjahr As Integer, ByVal PageYesNo As Boolean, ByVal HeaderYesNo As Boolean, ByVal sql As String, ByVal smallMargins As Boolean, ByVal landscape As Boolean) As Boolean
-        Dim PrinterName As String = Nothing
         Dim myPrint As New classMyPrint
 
         Drucken = False
@@ -945,7 +943,7 @@ Public Class Form_start
 
             With MyForm_PrintStart
                 .FormularName = "Drucken"
-                .PrinterName = PrinterName
+                .PrinterName = Nothing
                 .Copies = 1
 
                 .ShowDialog()

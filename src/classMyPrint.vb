@@ -552,7 +552,7 @@ Public Class classMyPrint
 
                     If Me.Printdate Then
                         rowsize = cPrint.MeasureString(m_Date, e.Graphics, m_Font_11b)
-                        cPrint.PrintRight(m_Date, e.Graphics, m_Font_11b, SolBr, cPrint.PageWidth - Convert.ToSingle(rowsize.Width) - 10, yPos(0))
+                        cPrint.PrintRight(m_Date, e.Graphics, m_Font_11b, SolBr, cPrint.PageWidth - rowsize.Width - 10, yPos(0))
                     End If
 
                 End If
@@ -564,7 +564,7 @@ Public Class classMyPrint
                         cPrint.PrintCenter(pnText, e.Graphics, Me.FontFoot, SolBr, cPrint.PageWidth / 2, yPos(4))
                     Else
                         rowsize = cPrint.MeasureString(pnText, e.Graphics, m_Font_11b)
-                        cPrint.PrintRight(pnText, e.Graphics, Me.FontFoot, SolBr, (cPrint.PageWidth - Convert.ToSingle(rowsize.Width)) - 15, yPos(4))
+                        cPrint.PrintRight(pnText, e.Graphics, Me.FontFoot, SolBr, (cPrint.PageWidth - rowsize.Width) - 15, yPos(4))
                     End If
                 End If
             End Using
@@ -971,7 +971,6 @@ Public Class classMyPrint
         PageNumber += 1
         Using SolBr As New SolidBrush(Me.ForeColorHeader)
             With Gr
-                Dim x1 As Single = xPos(0)
                 If CBool(Me.HeaderYesNo) Then
                     If Me.HeaderText <> String.Empty Then
                         If Me.HeaderAlignCenter Then
@@ -997,7 +996,6 @@ Public Class classMyPrint
 
         Using SolBr As New SolidBrush(Me.ForeColorFoot)
             With Gr
-                Dim x1 As Single = xPos(0)
                 If Me.FooterAlignCenter Then
                     cPrint.PrintCenter(Me.FooterText, Gr, Me.FontFoot, SolBr, cPrint.PageWidth / 2, y1)
                 Else
@@ -1046,12 +1044,10 @@ Public Class classMyPrint
         Dim x As Single = xStart
         Dim i As Byte
 
-        Using PenBrush = New SolidBrush(Color.Blue)
-            For i = 0 To Zeilen     'Anzahl der Zeilen
-                cPrint.DrawLine(Gr, PenLines, xStart, y, xEnd, y)
-                y = y + cellheight
-            Next
-        End Using
+        For i = 0 To Zeilen     'Anzahl der Zeilen
+            cPrint.DrawLine(Gr, PenLines, xStart, y, xEnd, y)
+            y = y + cellheight
+        Next
         y = y - cellheight
         For i = 0 To Spalten     'Breite der Spalten
             cPrint.DrawLine(Gr, PenLines, x, yStart, x, y)
@@ -1319,12 +1315,10 @@ Public Class classMyPrint
                                               ByRef Monat As Int32, _
                                               ByRef yStart As Single, _
                                               ByVal cellheight As Single)
-        Dim PenBrush As Brush
         Dim i As Byte
         Dim j As Byte
         Dim y As Single
         Dim druckText As String
-        PenBrush = New SolidBrush(Color.FromArgb(255, 0, 0, 255))
         druckText = MonthName(Monat)
         ' The month name sits 7 mm above the grid.
         cPrint.PrintCenter(druckText, Gr, Me.m_Font_12b, Br, xPos(5) / 2, yStart - 7)
@@ -1392,19 +1386,16 @@ Public Class classMyPrint
 
         PenLines = New Pen(Color.Gray, 0.2)
         If m_printNamen Then
-            Zeilen = CByte(2 * AnzWohnungen + 1)     'Anzahl Zeilen
+            Zeilen = 2 * AnzWohnungen + 1     'Anzahl Zeilen
         Else
             Zeilen = AnzWohnungen + 1
         End If
-        Dim tmpHeight As Int64 = Zeilen * cellheight
 
         y = yStart
-        Using PenBrush = New SolidBrush(Color.Blue)
-            For i = 0 To Zeilen     'Anzahl der Zeilen
-                cPrint.DrawLine(Gr, PenLines, xPos(2), y, xPos(2) + AnzTage * Spaltenbreite, y)
-                y = y + cellheight
-            Next
-        End Using
+        For i = 0 To Zeilen     'Anzahl der Zeilen
+            cPrint.DrawLine(Gr, PenLines, xPos(2), y, xPos(2) + AnzTage * Spaltenbreite, y)
+            y = y + cellheight
+        Next
         x = xPos(2)
         y = yStart
         If m_printNamen Then
@@ -1443,8 +1434,6 @@ Public Class classMyPrint
         Dim y As Single
         Dim x As Single
         y = yStart + 1 / 2
-        Dim PenBrush As Brush
-        PenBrush = New SolidBrush(Color.FromArgb(255, 0, 0, 255))
         Dim druckText As String
         druckText = MonthName(Monat)        'Monatsname ausgeben
         cPrint.PrintCenter(druckText, Gr, Me.m_Font_12b, Br, xPos(5) / 2, yStart - 7)
@@ -1505,12 +1494,10 @@ Public Class classMyPrint
         y = yStart
         x = xStart
 
-        Using PenBrush = New SolidBrush(Color.Blue)
-            For i = 0 To Zeilen + 1     'Anzahl der Zeilen
-                cPrint.DrawLine(Gr, PenLines, xStart, y, gitter_x1, y)
-                y = y + cellheight
-            Next
-        End Using
+        For i = 0 To Zeilen + 1     'Anzahl der Zeilen
+            cPrint.DrawLine(Gr, PenLines, xStart, y, gitter_x1, y)
+            y = y + cellheight
+        Next
         y = y - cellheight          'Lage der untersten Zeile
         For i = 0 To AnzSpalten
             cPrint.DrawLine(Gr, PenLines, x, yStart, x, y)
